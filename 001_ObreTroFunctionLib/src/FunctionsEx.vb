@@ -34,6 +34,25 @@ Public Class FunctionsEx
         COMMA
     End Enum
 
+    ''' <summary>
+    ''' The results of GetVersionHigher.
+    ''' </summary>
+    Enum eVersionHigher
+        EQUAL = 0
+        FIRST = 1
+        SECOND = 2
+    End Enum
+
+    ''' <summary>
+    ''' Window states, numbered as ProcessWindowStyle.
+    ''' </summary>
+    Enum eProcessWindows
+        Normal
+        Hidden
+        Minimized
+        Maximized
+    End Enum
+
 #End Region
 
 #Region "Class"

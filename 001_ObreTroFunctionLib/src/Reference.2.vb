@@ -193,3 +193,15 @@ End Class
 Public Delegate Sub checkVatApproxCompletedEventHandler(ByVal sender As Object, ByVal e As checkVatApproxCompletedEventArgs)
 
 Public Delegate Sub checkVatCompletedEventHandler(ByVal sender As Object, ByVal e As checkVatCompletedEventArgs)
+
+''' <summary>
+''' Match result of one trader field in checkVatApprox, as the service's schema sends it: "1"
+''' matches, "2" does not.
+''' </summary>
+<System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:ec.europa.eu:taxud:vies:services:checkVat:types")>  _
+Public Enum matchCode
+    <System.Xml.Serialization.XmlEnumAttribute("1")>  _
+    Item1
+    <System.Xml.Serialization.XmlEnumAttribute("2")>  _
+    Item2
+End Enum
