@@ -10,7 +10,7 @@ Partial Friend Class frmMain
     Private WithEvents FSW As FileSystemWatcher
 
 
-    Private Sub frmMain_Load(sender As Object, e As EventArgs)
+    Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Call LoadControls()
         Catch ex As Exception
@@ -18,7 +18,7 @@ Partial Friend Class frmMain
         End Try
     End Sub
 
-    Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Try
             ' The order control is unloaded before the open-order check, so this runs even when
             ' the close is then cancelled.
@@ -167,10 +167,10 @@ Partial Friend Class frmMain
     Private Function CheckOpenOrders() As DialogResult
 
         Try
-            ' Orders count as unconfirmed when OrderState is "DONE" or empty. The same filter is
-            ' used for the number shown in the message.
-            If Not CurrentOrders Is Nothing AndAlso CurrentOrders.Where(Function(u) u.OrderState = "DONE" Or u.OrderState = "").ToList.Count > 0 Then
-                Dim CountOpenOrders As Integer = CurrentOrders.Where(Function(u) u.OrderState = "DONE" Or u.OrderState = "").ToList.Count
+            ' Orders count as unconfirmed while their status is OPEN. The same filter is used for
+            ' the number shown in the message.
+            If Not CurrentOrders Is Nothing AndAlso CurrentOrders.Where(Function(u) u.OmStatus = CLASSES.eOrderStatus.OPEN.ToString).ToList.Count > 0 Then
+                Dim CountOpenOrders As Integer = CurrentOrders.Where(Function(u) u.OmStatus = CLASSES.eOrderStatus.OPEN.ToString).ToList.Count
 
                 Dim oResult As DialogResult
                 Dim msgBox As New MessageBoxExt.MessageBoxExt.CustomMessage()

@@ -457,8 +457,8 @@ SOUNDMUTE:
             NotificationsDelete()
         End If
 
-        'Falls der übergebene Auftrag unter "erkannt" mit Enter abgekürzt wird, werden dabei keine Benachrichtigungen angezeigt!
-        If Not SendAlert OrElse Not IsNotificationActive OrElse clAlert Is Nothing OrElse clAudioX Is Nothing Then Exit Sub
+        'Ohne fälliges Popup keine Benachrichtigung; eine offene bleibt stehen.
+        If Not SendAlert Then Exit Sub
 
         'War eine vorher geöffnete Benachrichtigung eventuell noch aktiv? Dann schließen und neu erstellen.
         OrderNotification_Clear()
@@ -478,7 +478,7 @@ SOUNDMUTE:
 
             Try
                 Select Case clSett.SePopupPosition
-                    Case eGuiPopupPosition.LEFTTOP : PopupPos = eAlertPosition.BottomLeft
+                    Case eGuiPopupPosition.LEFTBOTTOM : PopupPos = eAlertPosition.BottomLeft
                     Case eGuiPopupPosition.RIGHTTOP : PopupPos = eAlertPosition.TopRight
                     Case eGuiPopupPosition.RIGHTBOTTOM : PopupPos = eAlertPosition.BottomRight
                     Case Else : PopupPos = eAlertPosition.TopLeft
@@ -572,12 +572,12 @@ SOUNDMUTE:
             Select Case i
                 Case 1
                     OrderList = CurrentOrders.Where(Function(aOrder) aOrder.OmStatus = eOrderStatus.OPEN.ToString _
-                                                        AndAlso aOrder.OmStorno = False).OrderBy(Function(aOrder) aOrder.OmDateTime).ToList
+                                                        AndAlso aOrder.OmStorno = False).OrderBy(Function(aOrder) aOrder.OmCustStampDate).ToList
                 Case 2
                     OrderList = CurrentOrders.Where(Function(aOrder) aOrder.OmStatus <> eOrderStatus.OPEN.ToString _
-                                                        AndAlso aOrder.OmStorno = False).OrderByDescending(Function(aOrder) aOrder.OmDateTime).ToList
+                                                        AndAlso aOrder.OmStorno = False).OrderByDescending(Function(aOrder) aOrder.OmCustStampDate).ToList
                 Case 3
-                    OrderList = CurrentOrders.Where(Function(aOrder) aOrder.OmStorno).OrderByDescending(Function(aOrder) aOrder.OmDateTime).ToList
+                    OrderList = CurrentOrders.Where(Function(aOrder) aOrder.OmStorno).OrderByDescending(Function(aOrder) aOrder.OmCustStampDate).ToList
             End Select
 
             For Each _Order In OrderList

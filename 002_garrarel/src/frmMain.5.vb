@@ -297,9 +297,9 @@ Partial Friend Class frmMain
 
                 For Each rejectReservation In [Enum].GetValues(GetType (eOrderRejectedReservation))
                     addRejectReason = True
-                    ' MYC_REASON_10 is offered only when the order's PrCoLocationGuid equals this
-                    ' fixed value. Orders without properties never get it.
-                    If rejectReservation = eOrderRejectedReservation.MYC_REASON_10 AndAlso
+                    ' GARNODEX_REASON_10 is offered only when the order's PrCoLocationGuid equals
+                    ' this fixed value. Orders without properties never get it.
+                    If rejectReservation = eOrderRejectedReservation.GARNODEX_REASON_10 AndAlso
                        (tmpOrder Is Nothing OrElse tmpOrder.RelPropertiesMin Is Nothing OrElse
                         Not tmpOrder.RelPropertiesMin.PrCoLocationGuid = "9e46127e-391b-44b0-91e6-e59aea27c55a") _
                         Then _

@@ -84,7 +84,7 @@ Partial Class frmMain
                                        eOrderStatus.REJECTED.ToString,
                                        New DateTime(1900, 1, 1),
                                        textOrderRejectReason.Text,
-                                       String.Empty,
+                                       MarkthalleEmployer,
                                        String.Empty,
                                        _Error) Then
 

@@ -66,18 +66,6 @@ Partial Friend Class frmMain
     ''' </summary>
     Dim CurrentOrders As List(Of CLASS_OrdersMin)
 
-    ''' <summary>
-    ''' SendMessage is synchronous. It does not return until the thread that owns hwnd has handled
-    ''' the message, so sending to a window whose thread is busy or hung also stalls the calling
-    ''' thread. Declare Auto resolves to the Unicode entry point, SendMessageW, on Windows NT-based
-    ''' systems.
-    ''' </summary>
-    Public Declare Auto Function SendMessage Lib "user32.dll" ( _
-            ByVal hwnd As IntPtr, _
-            <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.U4)> ByVal Msg As Integer, _
-            ByVal wParam As IntPtr, _
-            ByVal lParam As IntPtr) As Integer
-
 #End Region
 
 End Class

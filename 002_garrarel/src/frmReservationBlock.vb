@@ -87,6 +87,41 @@ Public Class frmReservationBlock
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The block as the controls show it: the date, the time (whole day, until 14, from 16 or
+    ''' manual) and the area.
+    ''' </summary>
+    Private Function GetData() As CLASSES.CLASS_ResBlocked
+        Dim day As Date = dateBlock.Value.Date
+        Dim data As New CLASSES.CLASS_ResBlocked With {
+            .ReBDateFrom = day,
+            .ReBDateTo = day,
+            .ReBTimeAll = radTimeAll.Checked,
+            .ReBReason = String.Empty,
+            .ReBStampDate = Date.Now}
+
+        If radTimeTo14.Checked Then
+            data.ReBTimeFrom = day
+            data.ReBTimeTo = day.AddHours(14)
+        ElseIf radTimeFrom16.Checked Then
+            data.ReBTimeFrom = day.AddHours(16)
+            data.ReBTimeTo = day.AddDays(1).AddMinutes(-1)
+        ElseIf radTimeManual.Checked Then
+            data.ReBTimeFrom = day.Add(timeManualFrom.Value.TimeOfDay)
+            data.ReBTimeTo = day.Add(timeManualTo.Value.TimeOfDay)
+        End If
+
+        If radAreaSmoker.Checked Then
+            data.ReBSmoke = CLASSES.CLASS_ResBlocked.eSmokeAreas.SMOKE_AREA.ToString
+        ElseIf radAreaNoSmoker.Checked Then
+            data.ReBSmoke = CLASSES.CLASS_ResBlocked.eSmokeAreas.NO_SMOKE_AREA.ToString
+        Else
+            data.ReBSmoke = CLASSES.CLASS_ResBlocked.eSmokeAreas.NOTHING.ToString
+        End If
+
+        Return data
+    End Function
+
     Private Sub MyBase_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         Try
             If e.KeyCode = Keys.Escape Then

@@ -379,6 +379,36 @@ Public Class frmTimes
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The selected day as a SPECIAL entry; with _WithTimes its slot rows that offer pickup or
+    ''' delivery, as their checkboxes show them.
+    ''' </summary>
+    Private Function GetData(ByVal _WithTimes As Boolean) As CLASSES.CLASS_OrdLocationTimes
+        Dim day As Date = dateSelected.Value.Date
+        Dim LoTi As New CLASSES.CLASS_OrdLocationTimes With {
+            .LotCategory = CLASSES.CLASS_OrdLocationTimes.eLotCategory.SPECIAL.ToString,
+            .LotDateFrom = day,
+            .LotDateTo = day,
+            .RelTimesSpecial = New List(Of CLASSES.CLASS_OrdLocationTimes.CLASS_TimesSpecial)}
+
+        If _WithTimes Then
+            For i As Integer = 1 To 6
+                Dim slot As String = CType(Controls.Find("labTime" & i, True)(0), Label).Text
+                Dim pickup As CheckBoxX = CType(Controls.Find("chkOpenPickup" & i, True)(0), CheckBoxX)
+                Dim delivery As CheckBoxX = CType(Controls.Find("chkOpenDelivery" & i, True)(0), CheckBoxX)
+                If Not slot.Contains("-") OrElse Not (pickup.Checked OrElse delivery.Checked) Then Continue For
+
+                LoTi.RelTimesSpecial.Add(New CLASSES.CLASS_OrdLocationTimes.CLASS_TimesSpecial With {
+                    .TiSTimeFrom = day.Add(TimeSpan.Parse(slot.Split("-"c)(0))),
+                    .TiSTimeTo = day.Add(TimeSpan.Parse(slot.Split("-"c)(1))),
+                    .TiSPickup = pickup.Checked,
+                    .TiSDelivery = delivery.Checked})
+            Next
+        End If
+
+        Return LoTi
+    End Function
+
     Private Sub HideError()
         labError.Text = String.Empty
         labError.Visible = False
