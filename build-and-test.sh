@@ -4,7 +4,7 @@
 set -uo pipefail
 cd "$(dirname "$0")"
 dotnet build Desktop.slnx -nologo -v q -clp:ErrorsOnly || exit 1
-export MONO_IOMAP=all
+export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit
 PKGS=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 RUNNER="$PKGS/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 RESULTS=tests/bin/results.xml

@@ -1,0 +1,141 @@
+' Stand-in for the mono-webkit engine behind Mono's WebBrowser control: keeps the page written to it and draws nothing.
+
+''' <summary>
+''' The class Mono creates with MONO_BROWSER_ENGINE=webkit. Visual Basic cannot implement IWebBrowser (its
+''' CreateNewWindow event returns a value), so creating it hands back an Engine behind that interface.
+''' </summary>
+<EngineProxy>
+Public Class WebBrowser
+    Inherits ContextBoundObject
+End Class
+
+Friend Class EngineProxyAttribute
+    Inherits ProxyAttribute
+
+    Public Overrides Function CreateInstance(serverType As Type) As MarshalByRefObject
+        Return Dispatch.Wrap(Of IWebBrowser)(New Engine())
+    End Function
+End Class
+
+''' <summary>Passes the calls made on an interface to the target's member of the same name and parameter types.</summary>
+Friend Class Dispatch
+    Inherits RealProxy
+
+    Private ReadOnly target As Object
+
+    Private Sub New(contract As Type, target As Object)
+        MyBase.New(contract)
+        Me.target = target
+    End Sub
+
+    Friend Shared Function Wrap(Of T)(target As Object) As T
+        Return CType(New Dispatch(GetType(T), target).GetTransparentProxy(), T)
+    End Function
+
+    Public Overrides Function Invoke(msg As IMessage) As IMessage
+        If TypeOf msg Is IConstructionCallMessage Then Return EnterpriseServicesHelper.CreateConstructionReturnMessage(CType(msg, IConstructionCallMessage), Nothing)
+        Dim calling As IMethodCallMessage = CType(msg, IMethodCallMessage)
+        Dim member As MethodInfo = target.GetType().GetMethod(calling.MethodName, CType(calling.MethodSignature, Type()))
+        If member Is Nothing Then Return New ReturnMessage(New NotImplementedException(calling.MethodName), calling)
+        Try
+            Return New ReturnMessage(member.Invoke(target, calling.Args), Nothing, 0, Nothing, calling)
+        Catch ex As TargetInvocationException
+            Return New ReturnMessage(ex.InnerException, calling)
+        End Try
+    End Function
+End Class
+
+''' <summary>The engine (IWebBrowser and its INavigation): it can open about:blank only.</summary>
+Friend Class Engine
+
+    Private ReadOnly page As New Page()
+
+    Public ReadOnly Property Document As IDocument = Dispatch.Wrap(Of IDocument)(page)
+    Public ReadOnly Property Navigation As INavigation
+
+    Public Sub New()
+        Navigation = Dispatch.Wrap(Of INavigation)(Me)
+    End Sub
+
+    Public Function Load(handle As IntPtr, width As Integer, height As Integer) As Boolean
+        Return True
+    End Function
+
+    Public Sub Go(url As String)
+        Go(url, LoadFlags.None)
+    End Sub
+
+    ''' <summary>Opens an empty page and raises the load events the control waits for.</summary>
+    Public Sub Go(url As String, flags As LoadFlags)
+        If url <> "about:blank" Then Throw New NotImplementedException(url)
+        RaiseEvent LoadStarted(Me, New LoadStartedEventArgs(url, Nothing))
+        page.Html = String.Empty
+        RaiseEvent LoadCommited(Me, New LoadCommitedEventArgs(url))
+        RaiseEvent LoadFinished(Me, New LoadFinishedEventArgs(url))
+    End Sub
+
+    ' Nothing is drawn, so showing, hiding, sizing, leaving and closing change nothing.
+    Public Sub Activate()
+    End Sub
+    Public Sub Deactivate()
+    End Sub
+    Public Sub Resize(width As Integer, height As Integer)
+    End Sub
+    Public Sub FocusOut()
+    End Sub
+    Public Sub Shutdown()
+    End Sub
+
+    Public Event LoadStarted As LoadStartedEventHandler
+    Public Event LoadCommited As LoadCommitedEventHandler
+    Public Event LoadFinished As LoadFinishedEventHandler
+    ' The control also listens to these; no page here raises them.
+    Public Event MouseClick As NodeEventHandler
+    Public Event Focus As EventHandler
+    Public Event ProgressChanged As ProgressChangedEventHandler
+    Public Event Alert As AlertEventHandler
+    Public Event StatusChanged As StatusChangedEventHandler
+    Public Event SecurityChanged As SecurityChangedEventHandler
+    Public Event ContextMenuShown As ContextMenuEventHandler
+    Public Sub add_CreateNewWindow(handler As CreateNewWindowEventHandler)
+    End Sub
+End Class
+
+''' <summary>The open page (IDocument): its HTML as written.</summary>
+Friend Class Page
+
+    Friend Html As String = String.Empty
+
+    Public ReadOnly Property Body As IElement
+
+    Public Sub New()
+        Body = Dispatch.Wrap(Of IElement)(New Body(Me))
+    End Sub
+
+    ''' <summary>Each Write makes a new page of the text (Nothing: an empty page).</summary>
+    Public Sub Write(text As String)
+        Html = If(text, String.Empty)
+    End Sub
+End Class
+
+''' <summary>The page's body (IElement): the HTML between &lt;body&gt; and &lt;/body&gt;, or all of it.</summary>
+Friend Class Body
+
+    Private Shared ReadOnly BodyPart As New Regex("(?<=<body[^>]*>).*(?=</body\s*>)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+    Private ReadOnly page As Page
+
+    Public Sub New(page As Page)
+        Me.page = page
+    End Sub
+
+    Public Property InnerHTML As String
+        Get
+            Dim part = BodyPart.Match(page.Html)
+            Return If(part.Success, part.Value, page.Html)
+        End Get
+        Set(value As String)
+            Dim part = BodyPart.Match(page.Html)
+            page.Html = If(part.Success, page.Html.Remove(part.Index, part.Length).Insert(part.Index, If(value, String.Empty)), If(value, String.Empty))
+        End Set
+    End Property
+End Class
