@@ -20,7 +20,7 @@ Imports FunctionsLocal
 Imports FunctionsLocal.ReceiptPrinting
 Imports DevComponents.Editors
 Imports DevComponents.DotNetBar.Rendering
-Imports CLASSES
+Imports garrarel.CLASSES
 
 Partial Class frmMain
     Inherits MetroAppForm

@@ -1,4 +1,4 @@
-Imports FunctionsLocal
+Imports garrarel.FunctionsLocal
 Imports ObreTro.FunctionLib
 
 Imports Microsoft.Win32

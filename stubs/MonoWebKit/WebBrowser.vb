@@ -74,6 +74,10 @@ Friend Class Engine
         RaiseEvent LoadFinished(Me, New LoadFinishedEventArgs(url))
     End Sub
 
+    ''' <summary>The control reloads whenever its form is enabled or disabled (around every dialog): the page stays as written.</summary>
+    Public Sub Reload(options As ReloadOption)
+    End Sub
+
     ' Nothing is drawn, so showing, hiding, sizing, leaving and closing change nothing.
     Public Sub Activate()
     End Sub
