@@ -7,7 +7,8 @@ dotnet build Desktop.slnx -nologo -v q -clp:ErrorsOnly || exit 1
 # The order service stand-in, fresh from its seed data for each run.
 stubs/OrderService/service.sh stop
 stubs/OrderService/service.sh start || exit 1
-trap 'stubs/OrderService/service.sh stop' EXIT
+stubs/chrony/chrony.sh start || exit 1
+trap "stubs/OrderService/service.sh stop; stubs/chrony/chrony.sh stop" EXIT
 export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit
 PKGS=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 RUNNER="$PKGS/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"

@@ -83,6 +83,17 @@ Public Class CLASSES
         ''' </summary>
         NOTSET = 10
     End Enum
+    ''' <summary>
+    ''' Commands the order service sends along with the open-order count; the service matches them
+    ''' by name.
+    ''' </summary>
+    Public Enum eClientCommands
+        DESKTOP_APP_RESTART
+        DESKTOP_CLEAR_NTF_FILE
+        DESKTOP_SYNC_TIME
+        DESKTOP_APP_START
+        DESKTOP_PC_RESTART
+    End Enum
     Public Enum eOrderConfirmReservation
         <Description("")>
         MANUAL
@@ -307,7 +318,25 @@ Public Class CLASSES
 
 End Class
 
+''' <summary>
+''' The library's FunctionsEx (ProcessStart and the rest) with this program's own helpers.
+''' </summary>
 Friend Class FunctionsLocal
+    Inherits ObreTro.FunctionLib.FunctionsEx
+
+    ''' <summary>
+    ''' Downloads _Url into _DirTarget (the temp folder when Nothing) as _FileName (the URL's file
+    ''' name when Nothing) and returns the file's path; a failed download throws.
+    ''' </summary>
+    Friend Shared Function DownloadFile(_Url As String, Optional _DirTarget As String = Nothing, Optional _FileName As String = Nothing) As String
+        If String.IsNullOrWhiteSpace(_DirTarget) Then _DirTarget = IO.Path.GetTempPath
+        If String.IsNullOrWhiteSpace(_FileName) Then _FileName = IO.Path.GetFileName(New Uri(_Url).LocalPath)
+        Dim filePath As String = IO.Path.Combine(_DirTarget, _FileName)
+        Using client As New WebClient
+            client.DownloadFile(_Url, filePath)
+        End Using
+        Return filePath
+    End Function
 
     Friend Class PrinterEx
 

@@ -141,11 +141,11 @@ Partial Class Properties
     End Sub
 
     ''' <summary>
-    ''' One line per entry in the program's own log file in the data folder; never throws.
+    ''' One line per entry in the program's own log file in the data folder; never throws. Writes
+    ''' nothing while the data folder is missing: the service reads that as a client never started.
     ''' </summary>
     Friend Shared Sub LogWrite(_Function As String, _Text As String, _Type As eLogType, Optional _Detail As String = Nothing)
         Try
-            Directory.CreateDirectory(GetDirData)
             Dim line As String = String.Join(";", Date.Now.ToString("yyyy-MM-dd HH:mm:ss"), _Type.ToString, _Function, _Text, _Detail)
             SyncLock GetType(Properties)
                 File.AppendAllText(Path.Combine(GetDirData, GetType(Properties).Assembly.GetName.Name & ".log"), line & Environment.NewLine)

@@ -571,16 +571,15 @@ NEXT_CHECK:
                 tr_VersionServerString = tr_VerInfoServer.VerNrServerBeta
             End If
 
-            ' Only a comparison result other than FIRST or EQUAL between the server and installed
-            ' versions gets past this point.
-            If GetVersionHigher(tr_VersionServerString, tr_VersionClientString) = FunctionsEx.eVersionHigher.FIRST OrElse
+            ' Only a server version higher than the installed one (FIRST) gets past this point.
+            If GetVersionHigher(tr_VersionServerString, tr_VersionClientString) = FunctionsEx.eVersionHigher.SECOND OrElse
                 GetVersionHigher(tr_VersionServerString, tr_VersionClientString) = FunctionsEx.eVersionHigher.EQUAL Then
                 Exit Sub
             End If
 
 
             ' A download stored earlier is described by the update XML. If the server version
-            ' compared with it gives EQUAL or FIRST, the stored exe is run with no new download.
+            ' compared with it gives EQUAL or SECOND, the stored exe is run with no new download.
             ' Otherwise the XML is deleted and a new download follows.
             If File.Exists(Properties.GetFilePathUpdateXml) = True Then
                 Dim tr_UpdateXml As CLASSES.CLASS_VersionInfo = SerializationEx.XmlStringToObject(New CLASSES.CLASS_VersionInfo, My.Computer.FileSystem.ReadAllText(Properties.GetFilePathUpdateXml, System.Text.Encoding.Default))
@@ -590,7 +589,7 @@ NEXT_CHECK:
                 End If
 
                 Select Case GetVersionHigher(tr_VersionServerString, tr_VerSersion_UpdateXmlString)
-                    Case FunctionsEx.eVersionHigher.EQUAL, FunctionsEx.eVersionHigher.FIRST
+                    Case FunctionsEx.eVersionHigher.EQUAL, FunctionsEx.eVersionHigher.SECOND
                         UpdateExecute(Properties.GetFilePathUpdateExe)
                         Exit Sub
                     Case Else
@@ -599,7 +598,7 @@ NEXT_CHECK:
             End If
 
 
-            If GetVersionHigher(tr_VersionServerString, tr_VersionClientString) = FunctionsEx.eVersionHigher.SECOND Then
+            If GetVersionHigher(tr_VersionServerString, tr_VersionClientString) = FunctionsEx.eVersionHigher.FIRST Then
                 Dim tr_PathToDownload As String = String.Empty
                 Dim tr_Hash As String = String.Empty
                 Dim tr_PathToDownloadEncrypted As String = tr_WSvc.UpdateProgramPath_Get(Properties.GetKeyEncrypted, Properties.constOrderClientUIAppName, clSettings.SeIsBeta, Properties.GetAutoLoginEncrypted, clErrorMessage, tr_Hash)
