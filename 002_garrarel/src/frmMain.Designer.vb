@@ -1829,7 +1829,6 @@ Partial Class frmMain
         Me.btnOrderVisible.TabIndex = 3
         Me.btnOrderVisible.Text = "Auftrag ausblenden"
         Me.btnOrderVisible.TextColor = System.Drawing.Color.White
-        Me.btnOrderVisible.Visible = False
         '
         'tabItemOrderVisible
         '

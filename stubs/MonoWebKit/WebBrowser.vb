@@ -74,8 +74,10 @@ Friend Class Engine
         RaiseEvent LoadFinished(Me, New LoadFinishedEventArgs(url))
     End Sub
 
-    ''' <summary>The control reloads whenever its form is enabled or disabled (around every dialog): the page stays as written.</summary>
+    ''' <summary>The control reloads whenever its form is enabled or disabled (around every dialog) and has no document
+    ''' until the load ends: the page stays as written.</summary>
     Public Sub Reload(options As ReloadOption)
+        RaiseEvent LoadFinished(Me, New LoadFinishedEventArgs("about:blank"))
     End Sub
 
     ' Nothing is drawn, so showing, hiding, sizing, leaving and closing change nothing.

@@ -24,12 +24,12 @@ Public Class Seed
     Friend Shared ReadOnly Data As Seed = Load()
 
     ''' <summary>
-    ''' Dates in the file count from 1/1/2000 00:00, which stands for the moment of loading; earlier
+    ''' Dates in the file count from 1/1/2000 00:00, which stands for the minute of loading; earlier
     ''' years (unset dates) stay as they are. RelPropertiesMin of the file becomes OmPropertiesMin.
     ''' </summary>
     Private Shared Function Load() As Seed
         Dim s As Seed = SerializationEx.XmlStringToObject(New Seed, IO.File.ReadAllText(HostingEnvironment.MapPath("~/App_Data/seed.xml")))
-        Dim shift As TimeSpan = Date.Now - #1/1/2000#
+        Dim shift As TimeSpan = Date.Today.AddMinutes(Math.Floor(Date.Now.TimeOfDay.TotalMinutes)) - #1/1/2000#
         Dim Move = Function(d As Date) If(d.Year < 1999, d, d + shift)
         For Each o In s.Orders
             o.OmCustStampDate = Move(o.OmCustStampDate)

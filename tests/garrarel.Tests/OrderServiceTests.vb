@@ -25,8 +25,14 @@ Public Class OrderServiceTests
 
     <Fact>
     Public Sub LogIn_ListOrders_ConfirmOpenOrder()
+        Dim open = Function(o As CLASS_OrdersMin) o.OmStatus = eOrderStatus.OPEN.ToString AndAlso Not o.OmStorno AndAlso Not o.OmMaName
         Dim loginGuid = LogIn()
-        Dim order = Orders(loginGuid, Nothing).First(Function(o) o.OmStatus = eOrderStatus.OPEN.ToString AndAlso Not o.OmStorno AndAlso Not o.OmMaName)
+        ' The client's tests confirm and reject the seed's few open orders too.
+        If Not Orders(loginGuid, Nothing).Any(open) Then
+            ClientTestBase.RestartService()
+            loginGuid = LogIn()
+        End If
+        Dim order = Orders(loginGuid, Nothing).First(open)
         Dim timeRestaurant = Date.Today.AddHours(Date.Now.Hour + 1)
         Dim errorMessage As String = Nothing
 

@@ -17,8 +17,8 @@ Public MustInherit Class ServiceTestBase
     Private ReadOnly Started As New List(Of Process)
 
     Protected Sub New()
-        Settings.DirData = DirData
-        Settings.DirApp = DirApp
+        Settings("DirData") = DirData
+        Settings("DirApp") = DirApp
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -44,26 +44,20 @@ Namespace My
             End Get
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("")>  _
-        Public Property DirData() As String
+        Public ReadOnly Property DirData() As String
             Get
                 Return CType(Me("DirData"),String)
             End Get
-            Set
-                Me("DirData") = value
-            End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("../../../../../002_garrarel/src/bin/Debug/net48")>  _
-        Public Property DirApp() As String
+        Public ReadOnly Property DirApp() As String
             Get
                 Return CType(Me("DirApp"),String)
             End Get
-            Set
-                Me("DirApp") = value
-            End Set
         End Property
     End Class
 End Namespace
