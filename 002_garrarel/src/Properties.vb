@@ -121,19 +121,21 @@ Partial Class Properties
         File.WriteAllText(GetFilePathSettings, SerializationEx.ObjectToXmlString(_Settings))
     End Sub
 
+    Private Shared Function ValuesRead() As List(Of CLASSES.AppStorage)
+        If Not File.Exists(GetFilePathValues) Then Return New List(Of CLASSES.AppStorage)
+        Return SerializationEx.XmlStringToObject(New List(Of CLASSES.AppStorage), File.ReadAllText(GetFilePathValues))
+    End Function
+
     ''' <summary>
     ''' A value stored by name with ValueSet, as text; _Default when there is none.
     ''' </summary>
     Friend Shared Function ValueGet(_Name As String, Optional _Default As Object = Nothing) As Object
-        If Not File.Exists(GetFilePathValues) Then Return _Default
-        Dim values As List(Of CLASSES.AppStorage) = SerializationEx.XmlStringToObject(New List(Of CLASSES.AppStorage), File.ReadAllText(GetFilePathValues))
-        Dim value As CLASSES.AppStorage = values.Find(Function(v) v.StoPrName = _Name)
+        Dim value As CLASSES.AppStorage = ValuesRead.Find(Function(v) v.StoPrName = _Name)
         Return If(value Is Nothing, _Default, value.StoPrValueText)
     End Function
 
     Friend Shared Sub ValueSet(_Name As String, _Value As Object)
-        Dim values As New List(Of CLASSES.AppStorage)
-        If File.Exists(GetFilePathValues) Then values = SerializationEx.XmlStringToObject(values, File.ReadAllText(GetFilePathValues))
+        Dim values As List(Of CLASSES.AppStorage) = ValuesRead()
         values.RemoveAll(Function(v) v.StoPrName = _Name)
         values.Add(New CLASSES.AppStorage With {.StoPrUser = FunctionsEx.GetStampUser, .StoPrName = _Name, .StoPrValueText = CStr(_Value)})
         Directory.CreateDirectory(GetDirData)

@@ -76,13 +76,14 @@ Module WebServiceLocal
     Friend Sub CheckUpdate()
         Try
             Dim errorMessage As String = String.Empty
+            Dim isBeta As Boolean = Properties.SettingsRead.SeIsBeta
             Dim versionClient As String = FunctionsEx.GetFileVersionInfo(Application.ExecutablePath).ToString
-            Dim reply As String = WSvc.UpdateProgramVersion_Get(GetKeyEncrypted, Properties.constOrderClientUIAppName, versionClient, Properties.SettingsRead.SeIsBeta, GetAutoLoginEncrypted, errorMessage)
+            Dim reply As String = WSvc.UpdateProgramVersion_Get(GetKeyEncrypted, Properties.constOrderClientUIAppName, versionClient, isBeta, GetAutoLoginEncrypted, errorMessage)
             If Not String.IsNullOrWhiteSpace(errorMessage) Then Throw New Exception(errorMessage)
 
             Dim versionInfo As CLASSES.CLASS_VersionInfo = SerializationEx.XmlStringToObject(New CLASSES.CLASS_VersionInfo, Decrypt(reply))
             Dim versionServer As String = versionInfo.VerNrServerCurrent
-            If Properties.SettingsRead.SeIsBeta AndAlso Not String.IsNullOrWhiteSpace(versionInfo.VerNrServerBeta) Then versionServer = versionInfo.VerNrServerBeta
+            If isBeta AndAlso Not String.IsNullOrWhiteSpace(versionInfo.VerNrServerBeta) Then versionServer = versionInfo.VerNrServerBeta
 
             If FunctionsEx.GetVersionHigher(versionServer, versionClient) = FunctionsEx.eVersionHigher.FIRST Then
                 IO.Directory.CreateDirectory(Properties.GetDirUpdate)
