@@ -455,6 +455,7 @@ SOUNDMUTE:
         Else
             'Keine Einträge mehr vorhanden. Löschen...
             NotificationsDelete()
+            OrderNotification_Clear()
         End If
 
         'Ohne fälliges Popup keine Benachrichtigung; eine offene bleibt stehen.
@@ -561,6 +562,7 @@ SOUNDMUTE:
         ClearData()
         ClearOrderList()
 
+        DateUpdateOrderList = Date.Now
         CurrentOrders = GetOrdersVisible(Nothing, True)
 
         ' Tiles are added in three groups. Open orders come first, oldest first. Other
@@ -585,13 +587,13 @@ SOUNDMUTE:
             Next
         Next
 
-        ' Navigation and notifications are triggered only when at least one open, non-cancelled
-        ' order exists.
+        ' Navigation is triggered only when at least one open, non-cancelled order exists. The
+        ' notification check runs always, so it also closes an alert that no open order needs.
         If CurrentOrders.Where(Function(aOrder) aOrder.OmStatus = eOrderStatus.OPEN.ToString _
                                    AndAlso aOrder.OmStorno = False).Count > 0 Then
             snOrders.Select()
-            OrderNotification_Check()
         End If
+        OrderNotification_Check()
 
         SelectFirstOpenOrder()
 

@@ -15,7 +15,7 @@ Partial Class frmMain
 
     ''' <summary>
     ''' Background refresh: reads the list and, on the UI thread, reloads it when an order came or
-    ''' changed since the last load; otherwise open orders only get the alert check again.
+    ''' changed since the last load; otherwise only the alert check runs again.
     ''' </summary>
     Private Sub UpdateOrderList()
         Try
@@ -28,8 +28,7 @@ Partial Class frmMain
             Invoke(New DelUpdateOrderList(Sub()
                                               If changed Then
                                                   LoadOrderList()
-                                                  DateUpdateOrderList = Date.Now
-                                              ElseIf CountLocalOpenOrders(False) > 0 Then
+                                              Else
                                                   OrderNotification_Check()
                                               End If
                                           End Sub))

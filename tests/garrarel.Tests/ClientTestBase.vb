@@ -140,6 +140,13 @@ Public MustInherit Class ClientTestBase
         Assert.True(WaitFor(Function() GetType(Media.SoundPlayer).GetField("adev", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(player) IsNot Nothing))
     End Sub
 
+    ''' <summary>
+    ''' One refresh of the order list, as TimerOrders starts it, run on this thread.
+    ''' </summary>
+    Protected Shared Sub RefreshOrders()
+        GetType(frmMain).GetMethod("UpdateOrderList", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(FormMain, Nothing)
+    End Sub
+
     Protected Shared Function Alert() As Controls.DesktopAlertWindow
         Return Application.OpenForms.OfType(Of Controls.DesktopAlertWindow).SingleOrDefault
     End Function

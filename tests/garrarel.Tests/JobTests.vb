@@ -149,6 +149,10 @@ Public Class JobTests
         FormMain.btnOrderTimeAdd.PerformClick()
         FormMain.btnOrderTimeMinus.PerformClick()
         Assert.Equal(order.OmCustTime.AddMinutes(5).ToString("dd.MM.yyyy HH:mm"), FormMain.labOrderConfirmTime.Text)
+        ' A refresh of the unchanged list keeps the order and its new time.
+        RefreshOrders()
+        Assert.Equal(order.OmGuid, CType(FormMain.itemPnlOrders.Tag, CLASS_OrdersMin).OmGuid)
+        Assert.Equal(order.OmCustTime.AddMinutes(5).ToString("dd.MM.yyyy HH:mm"), FormMain.labOrderConfirmTime.Text)
         AssertSeen("ACHTUNG: Kunde hat eine WUNSCHZEIT angegeben!")
     End Sub
 

@@ -125,4 +125,20 @@ Public Class RuleTests
         Assert.False(check(Sub(s) s.SeSoundMuteDays = "0," & Weekday(Date.Today, FirstDayOfWeek.Monday)))
     End Sub
 
+    <Fact>
+    Public Sub Alert_TheRefreshAfterTheLastOpenOrderIsConfirmedClosesIt()
+        Dim order = Pick(Function(l) l.FirstOrDefault(Function(o) IsOpen(o) AndAlso Not o.OmMaName AndAlso Service(o) = eServices.PICKUP))
+        For Each o In GetOrdersVisible(Nothing, True).Where(Function(x) IsOpen(x) AndAlso x.OmGuid <> order.OmGuid)
+            Hide(o.OmGuid)
+        Next
+        ShowMain()
+        Assert.NotNull(Alert)
+        Click(Tile(order.OmGuid))
+        FormMain.btnOrderNavConfirmFinishPrint.PerformClick()
+        Assert.Equal(eOrderStatus.CONFIRMED.ToString, FromService(order.OmGuid).OmStatus)
+        RefreshOrders()
+        Assert.Null(Alert)
+        Assert.False(Field("IsNotificationActive"))
+    End Sub
+
 End Class
