@@ -45,6 +45,7 @@ Public Class EMailEx
         Dim LOC_Client As SmtpClient
         Dim LOC_To As String
         Dim LOC_BCC As String
+        Dim LOC_File As String
 
         ' Sets the protocol for every connection in the process, not just this send, and limits it
         ' to TLS 1.2.
@@ -104,6 +105,16 @@ Public Class EMailEx
         End If
         If (String.IsNullOrWhiteSpace(_BCC) = False) Then
             LOC_MailMsg.Bcc.Add(_BCC)
+        End If
+
+        If (String.IsNullOrWhiteSpace(_File) = False) Then
+            LOC_MailMsg.Attachments.Add(New Attachment(_File))
+        End If
+
+        If ((_FilesMulti Is Nothing) = False) AndAlso (_FilesMulti.Count > 0) Then
+            For Each LOC_File In _FilesMulti
+                LOC_MailMsg.Attachments.Add(New Attachment(LOC_File))
+            Next
         End If
 
         LOC_MailMsg.Priority = _MailPriority

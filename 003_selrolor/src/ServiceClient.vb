@@ -375,6 +375,7 @@ Public Class ServiceClient
                         Dim clProcesses() As Process = Process.GetProcessesByName(clProcessName)
                         For Each clProcess As Process In clProcesses
                             clProcess.Kill()
+                            clProcess.WaitForExit(10000)
                         Next
                     End If
 

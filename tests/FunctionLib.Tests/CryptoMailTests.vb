@@ -61,7 +61,8 @@ Public Class CryptoMailTests
             Loop
             EMailEx.SendEMail("127.0.0.1", "shop", "geheim", "info@pizzeria-roma.at", "Pizzeria Roma", _To:="kunde@example.com",
                               _ToMulti:=New List(Of String) From {"chef@pizzeria-roma.at"}, _Subject:="Bestellung 42",
-                              _Message:="<b>Danke</b>", _Port:=port, _SSL:=False, _TimeOut:=10000)
+                              _Message:="<b>Danke</b>", _File:=Attached("rechnung.txt", "Rechnung 42"),
+                              _FilesMulti:=New List(Of String) From {Attached("agb.txt", "AGB")}, _Port:=port, _SSL:=False, _TimeOut:=10000)
         Finally
             server.Kill()
         End Try
@@ -71,6 +72,16 @@ Public Class CryptoMailTests
         Assert.Contains("From: ""Pizzeria Roma"" <info@pizzeria-roma.at>", output)
         Assert.Contains("text/html", output)
         Assert.Contains("<b>Danke</b>", output)
+        For Each attachment As String In {"rechnung.txt", "agb.txt"}
+            Assert.Contains("content-disposition: attachment; filename=" & attachment, output.ToLower)
+        Next
+        Assert.Contains(Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("Rechnung 42")), output)
     End Sub
+
+    Private Shared Function Attached(name As String, content As String) As String
+        Dim attachedFile As String = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString("N"))).FullName, name)
+        IO.File.WriteAllText(attachedFile, content)
+        Return attachedFile
+    End Function
 
 End Class

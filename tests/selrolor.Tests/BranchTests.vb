@@ -10,12 +10,14 @@ Public Class BranchTests
     Public Sub PollNotifiesOnlyForEnabledServicesAndStopsAtAFailedLogIn()
         ' The seed has open pickup, delivery and reservation orders.
         OrderServiceFresh()
-        ClientRuns()
         Svc.clProperties = New Properties
         Svc.WSvc = New WSvcOrderClient.WSvcOrderClient
         Dim s As CLASSES.CLASS_Settings = SaveLoggedIn()
         s.SeNotificationPickup = False : s.SeNotificationDelivery = False : s.SeNotificationReservation = False
         Properties.SettingsSave(s)
+        ' The first poll takes the seed's server commands, which restart the client.
+        Run("ThreadTimerOrders")
+        ClientRuns()
         Run("ThreadTimerOrders")
         Assert.False(CommandWritten("OPEN_ORDERS_EXISTS"))
         s.SeNotificationReservation = True

@@ -29,17 +29,21 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub S2_OrderPollRunsTheServerCommandAndTellsTheRunningClient()
-        ' The fresh seed holds the pending command DESKTOP_CLEAR_NTF_FILE.
+    Public Sub S2_OrderPollRunsTheServerCommandsAndRestartsTheClient()
+        ' The fresh seed holds the pending commands DESKTOP_APP_RESTART, DESKTOP_CLEAR_NTF_FILE and DESKTOP_APP_START.
         OrderServiceFresh()
         SaveLoggedIn()
         File.WriteAllText(Properties.GetFilePathOrderNotifications, "<x/>")
-        ClientRuns()
+        ClientRuns(True)
+        Dim args As String = Path.Combine(DirApp, "args.txt")
+        WriteScript(Properties.GetFilePathClientExe, "echo ""$@"" >> args.txt")
         Svc.clProperties = New Properties
         Svc.WSvc = New WSvcOrderClient.WSvcOrderClient
         Run("ThreadTimerOrders")
         Assert.False(File.Exists(Properties.GetFilePathOrderNotifications))
-        Assert.True(CommandWritten("OPEN_ORDERS_EXISTS"))
+        ' The killed client is started again, not told to show its window.
+        Assert.False(CommandWritten("OPEN_MAIN"))
+        Assert.True(WaitFor(Function() File.Exists(args) AndAlso File.ReadAllText(args).Contains("-maximize")))
     End Sub
 
     <Fact>

@@ -78,11 +78,13 @@ Public MustInherit Class ServiceTestBase
 
     ''' <summary>
     ''' A program named like the client (a copy of sleep called garrarel) runs until the test ends.
+    ''' _Slow: a copy of dd holding 512 MB, which like the client takes a moment to end when killed.
     ''' </summary>
-    Protected Sub ClientRuns()
+    Protected Sub ClientRuns(Optional _Slow As Boolean = False)
         Dim exe As String = Path.Combine(Root, "garrarel")
-        File.Copy("/bin/sleep", exe, True)
-        Started.Add(Process.Start(exe, "60"))
+        File.Copy(If(_Slow, "/bin/dd", "/bin/sleep"), exe, True)
+        Started.Add(Process.Start(exe, If(_Slow, "if=/dev/zero of=/dev/null bs=512M", "60")))
+        If _Slow Then Threading.Thread.Sleep(1000)
     End Sub
 
     ''' <summary>
