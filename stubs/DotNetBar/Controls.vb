@@ -50,6 +50,15 @@ Namespace DotNetBar
         Private Sub AlignText()
             TextAlign = CType(1 << (_h + 4 * _v), ContentAlignment)
         End Sub
+
+        ' A text with markup is drawn as the items draw theirs; TextFormatFlags keeps the vertical alignment 2 bits up.
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            If Not Text.Contains("<") Then
+                MyBase.OnPaint(e)
+                Return
+            End If
+            TextRenderer.DrawText(e.Graphics, ToPlain(Text), Font, ClientRectangle, ForeColor, CType(_h Or _v << 2, TextFormatFlags) Or TextFormatFlags.WordBreak)
+        End Sub
     End Class
 
     Public Class ButtonX
@@ -257,10 +266,17 @@ Namespace DotNetBar.Controls
         Public Property WatermarkText As String
     End Class
 
+    ' An owner-drawn combo draws its entries' texts itself.
     Public Class ComboBoxEx
         Inherits ComboBox
 
         Public Property Style As eDotNetBarStyle
+
+        Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
+            e.DrawBackground()
+            If e.Index >= 0 Then TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), Font, e.Bounds, e.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine)
+            MyBase.OnDrawItem(e)
+        End Sub
     End Class
 
     Public Class Slider
@@ -276,11 +292,12 @@ Namespace DotNetBar.Controls
         Public Property Style As eDotNetBarStyle
     End Class
 
-    ' A captioned panel: controls added to it go into the client area below the caption.
+    ' A captioned panel: controls added to it go into the client area below the caption, which
+    ' takes each new size at once, so the children anchor to the size the designer gave.
     Public Class GroupPanel
         Inherits Panel
 
-        Private ReadOnly Client As New Panel With {.Dock = DockStyle.Fill}
+        Private ReadOnly Client As New Panel
 
         Public Sub New()
             Controls.Add(Client)
@@ -301,6 +318,17 @@ Namespace DotNetBar.Controls
         Protected Overrides Sub OnFontChanged(e As EventArgs)
             MyBase.OnFontChanged(e)
             Padding = New Padding(1, Font.Height + 4, 1, 1)
+            PlaceClient()
+        End Sub
+
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            PlaceClient()
+        End Sub
+
+        ' The base constructor may resize before the client area exists.
+        Private Sub PlaceClient()
+            Client?.SetBounds(Padding.Left, Padding.Top, Math.Max(0, Width - Padding.Horizontal), Math.Max(0, Height - Padding.Vertical))
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)

@@ -1,4 +1,4 @@
-' Stand-in for the mono-webkit engine behind Mono's WebBrowser control: keeps the page written to it and draws nothing.
+' Stand-in for the mono-webkit engine behind Mono's WebBrowser control: keeps the page written to it and shows its text, without layout or styles.
 
 ''' <summary>
 ''' The class Mono creates with MONO_BROWSER_ENGINE=webkit. Visual Basic cannot implement IWebBrowser (its
@@ -57,7 +57,12 @@ Friend Class Engine
         Navigation = Dispatch.Wrap(Of INavigation)(Me)
     End Sub
 
+    ''' <summary>The page's text goes into a read-only text box filling the control of that handle.</summary>
     Public Function Load(handle As IntPtr, width As Integer, height As Integer) As Boolean
+        If page.View Is Nothing Then
+            page.View = New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical, .Dock = DockStyle.Fill, .BorderStyle = BorderStyle.None}
+            Control.FromHandle(handle).Controls.Add(page.View)
+        End If
         Return True
     End Function
 
@@ -80,7 +85,7 @@ Friend Class Engine
         RaiseEvent LoadFinished(Me, New LoadFinishedEventArgs("about:blank"))
     End Sub
 
-    ' Nothing is drawn, so showing, hiding, sizing, leaving and closing change nothing.
+    ' The text box fills the control, so showing, hiding, sizing, leaving and closing change nothing here.
     Public Sub Activate()
     End Sub
     Public Sub Deactivate()
@@ -107,10 +112,25 @@ Friend Class Engine
     End Sub
 End Class
 
-''' <summary>The open page (IDocument): its HTML as written.</summary>
+''' <summary>The open page (IDocument): its HTML as written, and its text in the view.</summary>
 Friend Class Page
 
-    Friend Html As String = String.Empty
+    Private Shared ReadOnly LineBreak As New Regex("<(br|p|/tr)\b[^>]*>", RegexOptions.IgnoreCase)
+    Private Shared ReadOnly CellEnd As New Regex("</td>", RegexOptions.IgnoreCase)
+    Private Shared ReadOnly Tag As New Regex("<[^>]*>")
+    Private _html As String = String.Empty
+    Friend View As TextBox
+
+    ''' <summary>Setting it shows the text of its body: tags dropped, a line break for each br, p and table row, a space after each cell.</summary>
+    Friend Property Html As String
+        Get
+            Return _html
+        End Get
+        Set(value As String)
+            _html = value
+            If View IsNot Nothing Then View.Text = Net.WebUtility.HtmlDecode(Tag.Replace(CellEnd.Replace(LineBreak.Replace(Body.InnerHTML, vbCrLf), " "), String.Empty)).Trim
+        End Set
+    End Property
 
     Public ReadOnly Property Body As IElement
 
