@@ -375,8 +375,12 @@ Public Class ServiceClient
                         Dim clProcesses() As Process = Process.GetProcessesByName(clProcessName)
                         For Each clProcess As Process In clProcesses
                             clProcess.Kill()
-                            clProcess.WaitForExit(10000)
                         Next
+                        ' Kill does not wait: the start below must no longer find the killed UI (10 s at most).
+                        Dim clKilled As Date = Date.Now
+                        Do While ProcessRunningTimes(clProcessName) > 0 AndAlso Date.Now < clKilled.AddSeconds(10)
+                            Thread.Sleep(100)
+                        Loop
                     End If
 
                     If cServerCommands.Contains(CLASSES.eClientCommands.DESKTOP_CLEAR_NTF_FILE.ToString) Then
