@@ -19,7 +19,7 @@ Public Class EMailEx
             Return False
         End If
 
-        strRegexEMail = "^([0-9a-zA-Z]([-\.\w]*[0-9a-zA-Z])*@" & _
+        strRegexEMail = "^([0-9a-zA-Z]([-\.\w]*[0-9a-zA-Z])?@" & _
     "([0-9a-zA-Z][-\w]*[0-9a-zA-Z]\.)+[a-zA-Z]{2,9})$"
 
         If Text.RegularExpressions.Regex.IsMatch(_EMail, strRegexEMail, Text.RegularExpressions.RegexOptions.IgnoreCase) Then
@@ -75,7 +75,7 @@ Public Class EMailEx
                 If IsEmailValid(LOC_To) = False Then
                     Throw New System.Exception("Mailadresse (Empfänger: '" & LOC_To & "') ist leider nicht korrekt")
                 Else
-                    LOC_MailMsg.Bcc.Add(LOC_To)
+                    LOC_MailMsg.[To].Add(LOC_To)
                 End If
             Next
         End If
@@ -135,10 +135,13 @@ Public Class EMailEx
         ' Milliseconds; the default 30000 is 30 seconds.
         LOC_Client.Timeout = _TimeOut
 
-        Call LOC_Client.Send(LOC_MailMsg)
-
-        Call LOC_MailMsg.Dispose()
-        LOC_MailMsg = Nothing
+        Try
+            Call LOC_Client.Send(LOC_MailMsg)
+        Finally
+            Call LOC_MailMsg.Dispose()
+            LOC_MailMsg = Nothing
+            LOC_Client.Dispose()
+        End Try
 
     End Sub
 

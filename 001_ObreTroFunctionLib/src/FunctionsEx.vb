@@ -204,9 +204,9 @@ Public Class FunctionsEx
 
         myProcess.StartInfo.UseShellExecute = _UseShellExecute
 
-        myProcess.Start()
-
         myProcess.StartInfo.WindowStyle = _WindowStyle
+
+        myProcess.Start()
 
         ' _WaitForExit is in milliseconds; the default 600000 is ten minutes. Zero or less returns
         ' right after the start. _KillAfterTime only acts on a process still running after the
@@ -323,9 +323,7 @@ Public Class FunctionsEx
                 myProvider = New SHA256CryptoServiceProvider
         End Select
 
-        ' ASCII turns every non-ASCII character into "?", so texts that differ only there hash the
-        ' same.
-        Dim myBytes As Byte() = Encoding.ASCII.GetBytes(_Value)
+        Dim myBytes As Byte() = Encoding.UTF8.GetBytes(_Value)
         myBytes = myProvider.ComputeHash(myBytes)
 
         Dim mySourceHash As String = String.Empty
@@ -379,6 +377,7 @@ Public Class FunctionsEx
         Dim g As Graphics = Graphics.FromImage(newImg)
         g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         g.DrawImage(_SourceImage, 0, 0, newWidth, newHeight)
+        g.Dispose()
         Return newImg
 
     End Function
@@ -459,7 +458,7 @@ Public Class FunctionsEx
         If _UseOriginalResolution = True Then bmp.SetResolution(_Image.HorizontalResolution, _Image.VerticalResolution)
         Dim g As Graphics = Graphics.FromImage(bmp)
         ' White shows in the bands the canvas added around the image.
-        g.FillRectangle(New SolidBrush(Color.White), 0, 0, CInt(sourceWidth / resize), CInt(sourceHeight / resize))
+        g.FillRectangle(Brushes.White, 0, 0, CInt(sourceWidth / resize), CInt(sourceHeight / resize))
         g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
 
         Dim PositionX, PositionY, widthScale, heightScale As Single
@@ -520,15 +519,16 @@ Public Class FunctionsEx
                         _Image.Height / resize)
 
         g.Dispose()
+        If Not _ImageResizePercent = 100 Then _Image.Dispose()
         Return bmp
 
     End Function
 
     Public Shared Function ImageCompare(_Image1 As Bitmap, _Image2 As Bitmap) As Boolean
-        ' Width comes from the first image and height from the second; GetPixel throws if a
-        ' coordinate lies outside either image.
+        ' Images of different sizes differ.
+        If _Image1.Size <> _Image2.Size Then Return False
         For i As Integer = 0 To _Image1.Width - 1
-            For j As Integer = 0 To _Image2.Height - 1
+            For j As Integer = 0 To _Image1.Height - 1
                 If _Image1.GetPixel(i, j) <> _Image2.GetPixel(i, j) Then Return False
             Next
         Next
@@ -679,9 +679,14 @@ Public Class FunctionsEx
         myOpenFileDialog.Title = _Title
 
         ' Cancel returns Nothing, which callers must check.
-        If myOpenFileDialog.ShowDialog() = DialogResult.OK Then
-            Return myOpenFileDialog.FileNames
-        End If
+        Try
+            If myOpenFileDialog.ShowDialog() = DialogResult.OK Then
+                Return myOpenFileDialog.FileNames
+            End If
+        Finally
+            myOpenFileDialog.Dispose()
+            myReturnFiles.Dispose()
+        End Try
 
         myOpenFileDialog = Nothing
         Return Nothing
@@ -707,6 +712,7 @@ Public Class FunctionsEx
 
         Dim myMemoryStream As New System.IO.MemoryStream()
         myBitmap.Save(myMemoryStream, _Format)
+        myBitmap.Dispose()
         myMemoryStream.Flush()
         Return myMemoryStream.ToArray()
 
@@ -722,7 +728,9 @@ Public Class FunctionsEx
             ' Clone detaches the image from the stream closed next. The stream opens with
             ' read-write access, so a read-only or locked file returns Nothing, as does any other
             ' failure.
-            myImage = Image.FromStream(myFStream).Clone
+            Using myStreamImage As Image = Image.FromStream(myFStream)
+                myImage = myStreamImage.Clone
+            End Using
             myFStream.Close()
             GC.Collect()
             Return myImage

@@ -148,10 +148,11 @@ Public Class ListViewCustomReorder
                 End If
                 RaiseEvent DataReordered()
             End If
+        Finally
+            ' Runs on the early Exit Sub too, so a drop outside any row still ends the drag and
+            ' clears the marker.
             Me.LineAfter = InlineAssignHelper(Me.LineBefore, -1)
             Me.Invalidate()
-        Finally
-            ' Runs on the early Exit Sub too, so a drop outside any row still ends the drag.
             Me._itemDnD = Nothing
             Me.Cursor = System.Windows.Forms.Cursors.Default
         End Try

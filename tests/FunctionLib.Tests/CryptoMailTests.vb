@@ -34,6 +34,10 @@ Public Class CryptoMailTests
         Assert.False(EMailEx.IsEmailValid("info@pizzeria"))
         Assert.False(EMailEx.IsEmailValid("info pizzeria@roma.at"))
         Assert.False(EMailEx.IsEmailValid(" "))
+        ' A name typed without an address is refused at once.
+        Dim watch As Stopwatch = Stopwatch.StartNew
+        Assert.False(EMailEx.IsEmailValid("pizzeriaromawienhauptplatz"))
+        Assert.InRange(watch.ElapsedMilliseconds, 0, 1000)
         ' No server listens on port 1: the bad recipient throws before any connection.
         Dim ex As Exception = Assert.Throws(Of Exception)(Sub() EMailEx.SendEMail("127.0.0.1", "", "", "info@pizzeria-roma.at", _To:="kunde@example.com", _CC:="kunde@", _Port:=1, _SSL:=False))
         Assert.Contains("Empfänger CC: 'kunde@'", ex.Message)
@@ -68,7 +72,7 @@ Public Class CryptoMailTests
         End Try
         Dim output As String = server.StandardOutput.ReadToEnd
         Assert.Contains("Subject: Bestellung 42", output)
-        Assert.Contains("To: kunde@example.com", output)
+        Assert.Contains("To: chef@pizzeria-roma.at, kunde@example.com", output)
         Assert.Contains("From: ""Pizzeria Roma"" <info@pizzeria-roma.at>", output)
         Assert.Contains("text/html", output)
         Assert.Contains("<b>Danke</b>", output)

@@ -71,6 +71,7 @@ Public Class FormsTests
         bmp.SetPixel(3, 2, Color.Red)
         Dim bytes As Byte() = FunctionsEx.ImageToByteArray(bmp, Imaging.ImageFormat.Png)
         Assert.True(FunctionsEx.ImageCompare(bmp, FunctionsEx.ByteArrayToImage(bytes)))
+        Assert.False(FunctionsEx.ImageCompare(bmp, New Bitmap(8, 2)))
         IO.File.WriteAllBytes(file, bytes)
         Assert.True(FunctionsEx.ImageCompare(bmp, FunctionsEx.GetImageFromFile(file)))
         IO.File.Delete(file)
