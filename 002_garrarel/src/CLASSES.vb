@@ -345,7 +345,7 @@ Friend Class FunctionsLocal
             If String.IsNullOrWhiteSpace(_PrinterName) Then Throw New Exception("No Printer selected")
             Dim _Port As String
             ' A single quote is escaped so the name cannot close the WQL string literal early.
-            Dim _WMISearch As New System.Management.ManagementObjectSearcher("root\CIMV2", "SELECT * FROM Win32_Printer where Name ='" & _PrinterName.Replace("\\", "\\\\").Replace("'", "\'") & "'")
+            Dim _WMISearch As New System.Management.ManagementObjectSearcher("root\CIMV2", "SELECT * FROM Win32_Printer where Name ='" & _PrinterName.Replace("\", "\\").Replace("'", "\'") & "'")
             For Each _WmiObject As Management.ManagementObject In _WMISearch.Get()
                 ' DeviceID or Name may match, case-insensitively. The first match returns its
                 ' port; with no match the result is an empty string, not Nothing.
@@ -362,7 +362,7 @@ Friend Class FunctionsLocal
             ' is touched.
             If String.IsNullOrWhiteSpace(_PrinterName) Then Throw New Exception("No Printer selected")
             If String.IsNullOrWhiteSpace(_PrinterPort) Then Throw New Exception("No Port selected")
-            Dim _WMISearch As New System.Management.ManagementObjectSearcher("root\CIMV2", "SELECT * FROM Win32_Printer where Name ='" & _PrinterName.Replace("\\", "\\\\").Replace("'", "\'") & "'")
+            Dim _WMISearch As New System.Management.ManagementObjectSearcher("root\CIMV2", "SELECT * FROM Win32_Printer where Name ='" & _PrinterName.Replace("\", "\\").Replace("'", "\'") & "'")
             ' There is no Exit For, so every matching printer gets the port. With no match,
             ' nothing changes and no error is raised.
             For Each _WmiObject As Management.ManagementObject In _WMISearch.Get()
@@ -405,7 +405,7 @@ Friend Class FunctionsLocal
                     Return False
                 End If
             Catch ex As Exception
-                net.SetDefaultPrinter(OldDefault)
+                If net IsNot Nothing Then net.SetDefaultPrinter(OldDefault)
                 Return False
             Finally
                 net = Nothing

@@ -434,7 +434,7 @@ Partial Class frmMain
         End Try
     End Sub
 
-    Private Sub AudioClear(_Audio As System.Media.SoundPlayer)
+    Private Sub AudioClear(ByRef _Audio As System.Media.SoundPlayer)
         Try
             If _Audio IsNot Nothing Then
                 Try : _Audio.[Stop]() : Catch ex As Exception : End Try

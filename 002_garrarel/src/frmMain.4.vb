@@ -474,6 +474,7 @@ SOUNDMUTE:
             End Try
             'Hinweis-Bildschirm anzeigen
 
+            RemoveHandler DevComponents.DotNetBar.Controls.DesktopAlert.BeforeAlertDisplayed, AddressOf BeforeAlertDisplayed
             AddHandler DevComponents.DotNetBar.Controls.DesktopAlert.BeforeAlertDisplayed, AddressOf BeforeAlertDisplayed
             Dim PopupPos As eAlertPosition = Nothing
 

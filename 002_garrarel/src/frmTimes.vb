@@ -83,6 +83,7 @@ Public Class frmTimes
             CType(Controls.Find("chkOpenPickup" & i, True)(0), CheckBoxX).Visible = True
             CType(Controls.Find("chkOpenPickup" & i, True)(0), CheckBoxX).Checked = False
             CType(Controls.Find("labTime" & i, True)(0), Label).Text = String.Empty
+            CType(Controls.Find("labTime" & i, True)(0), Label).Visible = True
         Next
 
         ' The slot panel stays hidden unless slot rows are built below.
@@ -243,10 +244,10 @@ Public Class frmTimes
             Dim LastTimeTo As Date
             Dim hasChangeOver As Boolean = False
             Dim iI As Integer = 0
-            ' Rows are filled in start-time order. The list must hold at most six entries, because
-            ' only labTime1..6 and their checkboxes exist and Controls.Find would return no
-            ' control for a seventh.
+            ' Rows are filled in start-time order. Only labTime1..6 and their checkboxes exist, so
+            ' with more entries the rows stop at six and the slot panel stays hidden.
             For Each TiC In CustomTimeList.OrderBy(Function(x) x.LotCTimeFrom)
+                If iI = 6 Then hasChangeOver = True : Exit For
                 iI += 1
                 'Set time for GUI
                 Dim uiString As String = TiC.LotCTimeFrom.ToString("HH:mm") & "-" & TiC.LotCTimeTo.ToString("HH:mm")
@@ -273,7 +274,8 @@ Public Class frmTimes
                 LastTimeTo = TiC.LotCTimeTo
             Next
 
-            ' If any slot starts before the previous one ends, the whole slot panel stays hidden.
+            ' If any slot starts before the previous one ends, or there are more than six, the whole
+            ' slot panel stays hidden.
             If hasChangeOver Then
                 pnlTimesDetail.Visible = False
             Else
@@ -371,8 +373,12 @@ Public Class frmTimes
             LoadData()
         Catch ex As Exception
             ' Reload first so the checkboxes fall back to the state held by the service. The error
-            ' is shown after that because LoadData starts with HideError and would clear it.
-            LoadData()
+            ' is shown after that because LoadData starts with HideError and would clear it. A
+            ' reload that fails as well leaves the slot panel hidden.
+            Try
+                LoadData()
+            Catch
+            End Try
             Me.ShowError(ex.Message)
         Finally
             Me.Cursor = Cursors.Default

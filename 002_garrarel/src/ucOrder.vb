@@ -121,6 +121,7 @@ Friend Class ucOrder
                 oFooter = preferenceKey.GetValue("footer")
                 oHeader = preferenceKey.GetValue("header")
                 oFont = preferenceKey.GetValue("font")
+                RegistryReset = False
             End If
 
 
@@ -154,8 +155,8 @@ Friend Class ucOrder
             If (CustInfo.ToUpper().Contains("Historie Kunde".ToUpper())) Then
                 Dim OT_Start As Integer
                 Dim OT_End As Integer
-                OT_Start = CustInfo.IndexOf("<A href=", CustInfo.IndexOf("Historie Kunde") - 150)
-                OT_End = CustInfo.IndexOf("</A><BR>", OT_Start)
+                OT_Start = CustInfo.IndexOf("<A href=", CustInfo.IndexOf("Historie Kunde", StringComparison.OrdinalIgnoreCase) - 150, StringComparison.OrdinalIgnoreCase)
+                OT_End = CustInfo.IndexOf("</A><BR>", OT_Start, StringComparison.OrdinalIgnoreCase)
 
                 If (OT_Start > 0 AndAlso OT_End > 0) Then
                     CustInfo = CustInfo.Substring(0, OT_Start) & CustInfo.Substring(OT_End + 8)
@@ -206,6 +207,7 @@ Friend Class ucOrder
                     WebBrowser1.Print()
                 End If
             Else
+                WebBrowser1.Print()
             End If
         Catch ex As Exception
         End Try

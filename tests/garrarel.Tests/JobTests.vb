@@ -202,24 +202,34 @@ Public Class JobTests
         Dim states As New List(Of String)
         Answer(Sub(f)
                    Dim t = CType(f, frmTimes)
-                   Dim slot = Function(i As Integer) t.Controls.Find("labTime" & i, True)(0).Text &
+                   Dim slot = Function(i As Integer) If(t.Controls.Find("labTime" & i, True)(0).Visible, t.Controls.Find("labTime" & i, True)(0).Text, "-") &
                                   If(CType(t.Controls.Find("chkOpenPickup" & i, True)(0), CheckBoxX).Checked, " P", "") &
                                   If(CType(t.Controls.Find("chkOpenDelivery" & i, True)(0), CheckBoxX).Checked, " D", "")
                    Dim state = Sub() states.Add(If(t.pnlTimesDetail.Visible, slot(1) & ", " & slot(2) & ": ", "") & t.labRestaurantClosing.Text)
                    state()
                    t.chkOpenDelivery2.Checked = False
                    state()
-                   t.btnRestaurantClosing.PerformClick()
+                   t.chkOpenPickup2.Checked = False
                    state()
                    t.btnRestaurantClosing.PerformClick()
                    state()
+                   t.btnRestaurantClosing.PerformClick()
+                   state()
+                   ' With the service out of reach the switch fails, and so does the reload.
+                   Dim url As String = WSvc.Url
+                   WSvc.Url = "http://127.0.0.1:1/"
+                   t.chkOpenPickup1.Checked = False
+                   WSvc.Url = url
+                   states.Add(t.labError.Visible.ToString)
                    t.btnCancel.PerformClick()
                End Sub)
         Click(FormMain.btnOpenTimes)
         Assert.Equal({"11:00-14:00 P D, 17:00-22:00 P D: Restaurant ist heute GEÖFFNET",
                       "11:00-14:00 P D, 17:00-22:00 P: Restaurant ist heute GEÖFFNET",
+                      "11:00-14:00 P D, -: Restaurant ist heute GEÖFFNET",
                       "Restaurant ist aktuell GESCHLOSSEN",
-                      "11:00-14:00 P D, 17:00-22:00 P D: Restaurant ist heute GEÖFFNET"}, states)
+                      "11:00-14:00 P D, 17:00-22:00 P D: Restaurant ist heute GEÖFFNET",
+                      "True"}, states)
         AssertSeen("frmTimes")
     End Sub
 
@@ -321,6 +331,8 @@ Public Class JobTests
     Public Sub G14_PrintAddsNoteOnceAndDropsHistoryLink()
         Dim open = Pick(Function(l) l.FirstOrDefault(AddressOf IsOpen))
         Dim done = Pick(Function(l) l.FirstOrDefault(Function(o) Not IsOpen(o)))
+        ' The page setup that printing changes comes back after it as it was before the first print.
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Internet Explorer\PageSetup").SetValue("margin_top", "0.5")
         ShowMain()
         Click(Tile(done.OmGuid))
         FormMain.btnMenuPrint.PerformClick()
@@ -333,6 +345,9 @@ Public Class JobTests
         FormMain.UcOrderData.PrintData()
         Assert.DoesNotContain("Historie Kunde", DocumentHtml)
         Assert.EndsWith("Ende</div>", DocumentHtml)
+        GetType(ucOrder).GetMethod("TimerRestoreRegistry_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(FormMain.UcOrderData, {Nothing, EventArgs.Empty})
+        Assert.Equal("0.5", Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\PageSetup").GetValue("margin_top"))
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\Internet Explorer\PageSetup")
 
         Answer(Ok)
         Click(Tile(open.OmGuid))

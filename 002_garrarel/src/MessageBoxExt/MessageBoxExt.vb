@@ -92,6 +92,7 @@ Class MessageBoxExt
             Else
                 xRes = f1.ShowDialog()
             End If
+            f1.Dispose()
             Return xRes
         Catch ex As Exception
             Return DialogResult.None
