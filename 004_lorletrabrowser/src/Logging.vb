@@ -71,49 +71,52 @@ Imports System.Text.UTF8Encoding
             ' One log file per process name in the temp folder. Instances with the same name
             ' append to the same file.
             Dim fileDir As String = IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetFileName(System.Diagnostics.Process.GetCurrentProcess.ProcessName) & ".csv")
-            ' Files over 1,000,000 bytes are deleted. The next write then starts a new file with a
-            ' header row.
-            If Functions.GetFileSize(fileDir, True) > 1000000L Then
-                IO.File.Delete(fileDir)
-            End If
-
-            Dim isNewFile As Boolean = False
-            If Not IO.File.Exists(fileDir) Then
-                isNewFile = True
-                Header.Add("Date")
-                Header.Add("Type")
-                Header.Add("Text")
-                Header.Add("UserGuid")
-                Header.Add("LoginToken")
-                Header.Add("Class")
-                Header.Add("Function")
-                Header.Add("TextDetail")
-            End If
-
-            Using sw As New StreamWriter(fileDir, True, Text.Encoding.UTF8)
-                If isNewFile Then
-                    Dim Line As String = String.Empty
-                    For Each Name As String In Header
-                        Line &= Stringqualifier & Name & Stringqualifier & Separator
-                    Next
-                    If Not String.IsNullOrWhiteSpace(Line) Then
-                        ' This drops only the trailing separator, so a row with 8 values gets
-                        ' exactly 7 separators.
-                        If (Line.EndsWith(Separator) = True) Then Line = Line.Substring(0, Line.Length - 1)
-                        sw.WriteLine(Line)
-                    End If
-                    isNewFile = False
+            ' One writer at a time, so calls running at once (_Async) do not fail on the open file.
+            SyncLock GetType(Logging)
+                ' Files over 1,000,000 bytes are deleted. The next write then starts a new file with a
+                ' header row.
+                If Functions.GetFileSize(fileDir, True) > 1000000L Then
+                    IO.File.Delete(fileDir)
                 End If
 
-                For Each Val As String In Vals
-                    ' Values that are Nothing concatenate as empty text and give an empty quoted
-                    ' field.
-                    dbStr &= Stringqualifier & Val & Stringqualifier & Separator
-                Next
+                Dim isNewFile As Boolean = False
+                If Not IO.File.Exists(fileDir) Then
+                    isNewFile = True
+                    Header.Add("Date")
+                    Header.Add("Type")
+                    Header.Add("Text")
+                    Header.Add("UserGuid")
+                    Header.Add("LoginToken")
+                    Header.Add("Class")
+                    Header.Add("Function")
+                    Header.Add("TextDetail")
+                End If
 
-                If (dbStr.EndsWith(Separator) = True) Then dbStr = dbStr.Substring(0, dbStr.Length - 1)
-                sw.WriteLine(dbStr)
-            End Using
+                Using sw As New StreamWriter(fileDir, True, Text.Encoding.UTF8)
+                    If isNewFile Then
+                        Dim Line As String = String.Empty
+                        For Each Name As String In Header
+                            Line &= Stringqualifier & Name & Stringqualifier & Separator
+                        Next
+                        If Not String.IsNullOrWhiteSpace(Line) Then
+                            ' This drops only the trailing separator, so a row with 8 values gets
+                            ' exactly 7 separators.
+                            If (Line.EndsWith(Separator) = True) Then Line = Line.Substring(0, Line.Length - 1)
+                            sw.WriteLine(Line)
+                        End If
+                        isNewFile = False
+                    End If
+
+                    For Each Val As String In Vals
+                        ' Values that are Nothing concatenate as empty text and give an empty quoted
+                        ' field.
+                        dbStr &= Stringqualifier & Val & Stringqualifier & Separator
+                    Next
+
+                    If (dbStr.EndsWith(Separator) = True) Then dbStr = dbStr.Substring(0, dbStr.Length - 1)
+                    sw.WriteLine(dbStr)
+                End Using
+            End SyncLock
 
         Catch ex As Exception
 
