@@ -20,7 +20,7 @@ Public Class FunctionsEx
     Enum eHashType
         SHA1
         SHA256
-        MDA5
+        MD5
     End Enum
 
     Enum eUniqueCode
@@ -86,9 +86,7 @@ Public Class FunctionsEx
 
     Public Shared Function GetFirstDayOfMonth(_Date As DateTime) As DateTime
 
-        Dim FirstDayOfMonth = New DateTime(_Date.Year, _Date.Month, 1)
-
-        Return FirstDayOfMonth
+        Return New DateTime(_Date.Year, _Date.Month, 1)
 
     End Function
 
@@ -264,10 +262,10 @@ Public Class FunctionsEx
                                            Optional _HashType As eHashType = eHashType.SHA1) As String
 
 
-        ' Declared as Object, so ComputeHash and Hash are resolved at run time. MDA5 selects MD5.
+        ' Declared as Object, so ComputeHash and Hash are resolved at run time.
         Dim myProvider As Object = Nothing
         Select Case _HashType
-            Case eHashType.MDA5
+            Case eHashType.MD5
                 myProvider = New MD5CryptoServiceProvider
             Case eHashType.SHA1
                 myProvider = New SHA1CryptoServiceProvider
@@ -315,7 +313,7 @@ Public Class FunctionsEx
 
         Dim myProvider As Object = Nothing
         Select Case _HashType
-            Case eHashType.MDA5
+            Case eHashType.MD5
                 myProvider = New MD5CryptoServiceProvider
             Case eHashType.SHA1
                 myProvider = New SHA1CryptoServiceProvider
@@ -461,12 +459,10 @@ Public Class FunctionsEx
         g.FillRectangle(Brushes.White, 0, 0, CInt(sourceWidth / resize), CInt(sourceHeight / resize))
         g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
 
-        Dim PositionX, PositionY, widthScale, heightScale As Single
+        Dim PositionX, PositionY As Single
 
         PositionX = 0
         PositionY = 0
-        widthScale = 0
-        heightScale = 0
 
         ' Resizing happens after the canvas size is fixed, so below 100 the margin grows; above
         ' 100 the image overhangs the canvas and is cut off at the edges.
@@ -652,7 +648,6 @@ Public Class FunctionsEx
                                          Optional _Filter As String = "Alle Dateien (*.*)|*.*",
                                          Optional _FilterVorlage As eFileType = eFileType.NOTHING) As String()
 
-        Dim myReturnFiles As New OpenFileDialog
         Dim myOpenFileDialog As New OpenFileDialog
 
         If Not String.IsNullOrEmpty(_InitDirectory) Then myOpenFileDialog.InitialDirectory = _InitDirectory
@@ -685,7 +680,6 @@ Public Class FunctionsEx
             End If
         Finally
             myOpenFileDialog.Dispose()
-            myReturnFiles.Dispose()
         End Try
 
         myOpenFileDialog = Nothing
@@ -694,13 +688,9 @@ Public Class FunctionsEx
 
 
     Public Shared Function ByteArrayToImage(ByVal _Bytes() As Byte) As Image
-        Dim myImage As Image = Nothing
-
         'Convert Byte() to Image
         Dim mstream As New System.IO.MemoryStream(_Bytes)
-        myImage = System.Drawing.Image.FromStream(mstream)
-
-        Return myImage
+        Return System.Drawing.Image.FromStream(mstream)
     End Function
 
     Public Shared Function ImageToByteArray(ByVal _Image As Image,
@@ -937,11 +927,11 @@ Public Class FunctionsEx
                                             ByRef _Version2 As String) As Int16
 
         Try
-            If String.IsNullOrEmpty(_Version1) And String.IsNullOrEmpty(_Version2) Then Return 0
-            ' Returns 1 if the first version is higher, 2 if the second is, 0 if equal, -1 if a
-            ' part fails to parse.
-            If String.IsNullOrEmpty(_Version1) And Not String.IsNullOrEmpty(_Version2) Then Return 2
-            If Not String.IsNullOrEmpty(_Version1) And String.IsNullOrEmpty(_Version2) Then Return 1
+            If String.IsNullOrEmpty(_Version1) And String.IsNullOrEmpty(_Version2) Then Return eVersionHigher.EQUAL
+            ' Returns FIRST if the first version is higher, SECOND if the second is, EQUAL if equal,
+            ' -1 if a part fails to parse.
+            If String.IsNullOrEmpty(_Version1) And Not String.IsNullOrEmpty(_Version2) Then Return eVersionHigher.SECOND
+            If Not String.IsNullOrEmpty(_Version1) And String.IsNullOrEmpty(_Version2) Then Return eVersionHigher.FIRST
 
             Dim myVArr1() As String = Split(_Version1, ".")
             Dim myVArr2() As String = Split(_Version2, ".")
@@ -954,24 +944,24 @@ Public Class FunctionsEx
                 ' With equal common parts the longer version wins, so "1.2.0" counts as higher
                 ' than "1.2". Empty parts such as in "1..2" count as 0.
                 If myCount > UBound(myVArr2) Then
-                    Return 1
+                    Return eVersionHigher.FIRST
                 End If
 
                 If myCount > UBound(myVArr1) Then
-                    Return 2
+                    Return eVersionHigher.SECOND
                 End If
 
                 If FormatStringToInteger(myVArr1(myCount)) > FormatStringToInteger(myVArr2(myCount)) Then
-                    Return 1
+                    Return eVersionHigher.FIRST
                 End If
 
                 If FormatStringToInteger(myVArr2(myCount)) > FormatStringToInteger(myVArr1(myCount)) Then
-                    Return 2
+                    Return eVersionHigher.SECOND
                 End If
 
             Next
 
-            Return 0
+            Return eVersionHigher.EQUAL
 
         Catch ex As Exception
             Return -1

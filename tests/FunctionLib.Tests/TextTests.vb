@@ -16,8 +16,8 @@ Public Class TextTests
         Assert.Equal("A9993E364706816ABA3E25717850C26C9CD0D89D", FunctionsEx.GetHashFromFile(file))
         Assert.Equal("a9993e364706816aba3e25717850c26c9cd0d89d", FunctionsEx.GetHashFromText("abc"))
         Assert.Equal("ba7816bf8f01cfea414140de5dae2223b00361a396177a9cb410ff61f20015ad", FunctionsEx.GetHashFromText("abc", FunctionsEx.eHashType.SHA256))
-        Assert.Equal(FunctionsEx.GetHashFromText("abc", FunctionsEx.eHashType.MDA5), FunctionsEx.GetHashFromFile(file, FunctionsEx.eHashType.MDA5).ToLower)
-        Assert.Equal("900150983cd24fb0d6963f7d28e17f72", FunctionsEx.GetHashFromText("abc", FunctionsEx.eHashType.MDA5))
+        Assert.Equal(FunctionsEx.GetHashFromText("abc", FunctionsEx.eHashType.MD5), FunctionsEx.GetHashFromFile(file, FunctionsEx.eHashType.MD5).ToLower)
+        Assert.Equal("900150983cd24fb0d6963f7d28e17f72", FunctionsEx.GetHashFromText("abc", FunctionsEx.eHashType.MD5))
         Assert.NotEqual(FunctionsEx.GetHashFromText("Käse"), FunctionsEx.GetHashFromText("Köse"))
 
         ' 1536 bytes are 1.5 KB, which rounds to even: 2; 2560 bytes (2.5 KB) give 2 as well.
