@@ -67,18 +67,18 @@ Public Class Cryptography
         Dim _CryptoStream As New CryptoStream(_MemStream, _MyAes.CreateDecryptor(), CryptoStreamMode.Write)
         'Get the bytes fo the string to decrypt
         Dim _EncryptedBytes() As Byte
-        Dim _DecryptedBytes As String
+        Dim _DecryptedText As String
         Try
             _EncryptedBytes = Convert.FromBase64String(_StringToDecrypt)
             'Write encyted message to the MemoryStream
             _CryptoStream.Write(_EncryptedBytes, 0, _EncryptedBytes.Length)
             _CryptoStream.Close()
             'Get the decrypted data from the MemoryStream
-            _DecryptedBytes = System.Text.Encoding.UTF8.GetString(_MemStream.ToArray)
+            _DecryptedText = System.Text.Encoding.UTF8.GetString(_MemStream.ToArray)
         Catch
-            _DecryptedBytes = String.Empty
+            _DecryptedText = String.Empty
         End Try
-        Return _DecryptedBytes
+        Return _DecryptedText
     End Function
 
 End Class

@@ -14,12 +14,12 @@ Public Class EnumEx
     ''' otherwise the field name itself is compared. Returns Nothing when nothing matches, so test
     ''' the result before casting.
     ''' </summary>
-    Public Shared Function GetEnumValue(ByVal _Value As Type, ByVal _Description As String) As Object
+    Public Shared Function GetEnumValue(ByVal _Type As Type, ByVal _Description As String) As Object
         Dim LOC_FieldInfo() As System.Reflection.FieldInfo
         Dim LOC_DescriptionAttributes As DescriptionAttribute()
         Dim LOC_Field As System.Reflection.FieldInfo
 
-        LOC_FieldInfo = _Value.GetFields
+        LOC_FieldInfo = _Type.GetFields
 
         For Each LOC_Field In LOC_FieldInfo
             LOC_DescriptionAttributes = DirectCast(LOC_Field.GetCustomAttributes(GetType(DescriptionAttribute), False), DescriptionAttribute())

@@ -151,17 +151,14 @@ Public Class ListViewCustomReorder
         Finally
             ' Runs on the early Exit Sub too, so a drop outside any row still ends the drag and
             ' clears the marker.
-            Me.LineAfter = InlineAssignHelper(Me.LineBefore, -1)
+            Me.LineBefore = -1
+            Me.LineAfter = -1
             Me.Invalidate()
             Me._itemDnD = Nothing
             Me.Cursor = System.Windows.Forms.Cursors.Default
         End Try
 
     End Sub
-    Private Shared Function InlineAssignHelper(Of T)(ByRef target As T, ByVal value As T) As T
-        target = value
-        Return value
-    End Function
 
     ''' <summary>
     ''' Moves every selected row one step up (True) or down. If any selected row is already

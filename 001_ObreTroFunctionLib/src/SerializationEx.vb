@@ -23,19 +23,19 @@ Public Class SerializationEx
 
     End Function
 
-    Public Shared Function ObjectToXmlString(ByVal _ObjectType As Object) As String
+    Public Shared Function ObjectToXmlString(ByVal _Object As Object) As String
 
         Dim LOC_XMLSerializer As XmlSerializer
         Dim LOC_XMLStringBuilder As StringBuilder
 
-        LOC_XMLSerializer = New XmlSerializer(_ObjectType.GetType())
+        LOC_XMLSerializer = New XmlSerializer(_Object.GetType())
 
         LOC_XMLStringBuilder = New StringBuilder
 
         Dim LOC_XMLStringWriter As StringWriter
         LOC_XMLStringWriter = New StringWriter(LOC_XMLStringBuilder)
 
-        LOC_XMLSerializer.Serialize(LOC_XMLStringWriter, _ObjectType)
+        LOC_XMLSerializer.Serialize(LOC_XMLStringWriter, _Object)
 
         ' A StringWriter reports UTF-16, so the XML declaration names utf-16 whatever encoding the
         ' text is later saved in.
