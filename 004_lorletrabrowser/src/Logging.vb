@@ -64,23 +64,22 @@ Imports System.Text.UTF8Encoding
             Vals.Add(_Function)
             Vals.Add(_TextDetail.Replace(Stringqualifier, String.Empty))
 
-            Dim strHeader As String = String.Empty
             Dim Separator As String = Microsoft.VisualBasic.ChrW(59).ToString()
             Dim Header As New List(Of String)
 
             ' One log file per process name in the temp folder. Instances with the same name
             ' append to the same file.
-            Dim fileDir As String = IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetFileName(System.Diagnostics.Process.GetCurrentProcess.ProcessName) & ".csv")
+            Dim filePath As String = IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetFileName(System.Diagnostics.Process.GetCurrentProcess.ProcessName) & ".csv")
             ' One writer at a time, so calls running at once (_Async) do not fail on the open file.
             SyncLock GetType(Logging)
                 ' Files over 1,000,000 bytes are deleted. The next write then starts a new file with a
                 ' header row.
-                If Functions.GetFileSize(fileDir, True) > 1000000L Then
-                    IO.File.Delete(fileDir)
+                If Functions.GetFileSize(filePath, True) > 1000000L Then
+                    IO.File.Delete(filePath)
                 End If
 
                 Dim isNewFile As Boolean = False
-                If Not IO.File.Exists(fileDir) Then
+                If Not IO.File.Exists(filePath) Then
                     isNewFile = True
                     Header.Add("Date")
                     Header.Add("Type")
@@ -92,7 +91,7 @@ Imports System.Text.UTF8Encoding
                     Header.Add("TextDetail")
                 End If
 
-                Using sw As New StreamWriter(fileDir, True, Text.Encoding.UTF8)
+                Using sw As New StreamWriter(filePath, True, Text.Encoding.UTF8)
                     If isNewFile Then
                         Dim Line As String = String.Empty
                         For Each Name As String In Header

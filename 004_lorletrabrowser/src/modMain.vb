@@ -24,11 +24,6 @@ Module modMain
 
             Dim url As String = String.Empty
 
-            Try
-            Catch ex As Exception
-
-            End Try
-
             If Not (args Is Nothing) AndAlso args.Count > 0 Then
                 Select Case True
                     ' The URL case is tested first, so a URL that contains "install" opens the
