@@ -55,7 +55,7 @@ Public Class BrowserTests
     End Function
 
     <Fact>
-    Public Sub B1_OpensUrlOrStartPageInFixedWindow()
+    Public Sub OpensUrlOrStartPageInFixedWindow()
         SetRuntime(True)
         Dim shown As New List(Of String)
         Dim rows As String
@@ -89,7 +89,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub B2_InstallRunsSetupBesideTheProgram()
+    Public Sub InstallRunsSetupBesideTheProgram()
         ' The setup is looked for beside the started exe, so the program runs as its own process here.
         For Each name As String In {"lorletrabrowser.exe", "ObreTro.FunctionLib.dll", "Microsoft.Web.WebView2.dll"}
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), Path.Combine(Dir, name))
@@ -132,7 +132,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub B3_OffersSetupWhenRuntimeMissing()
+    Public Sub OffersSetupWhenRuntimeMissing()
         Dim captions As New List(Of String)
         Dim answer = Sub(f As Form, result As DialogResult)
                          captions.Add(f.Text)
@@ -154,8 +154,8 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub B4_LogsRowToCsvInTempFolder()
-        Dim text As String = "Test ""B4"" " & Guid.NewGuid.ToString
+    Public Sub LogsRowToCsvInTempFolder()
+        Dim text As String = "Test ""quoted"" " & Guid.NewGuid.ToString
         Logging.Add(Logging.eLogType.WARNING, text)
         Assert.EndsWith("""WARNING"";""" & text.Replace("""", "") & """;"""";"""";"""";"""";""""", File.ReadAllLines(LogFile).Last)
     End Sub
