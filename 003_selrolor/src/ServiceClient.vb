@@ -122,9 +122,9 @@ Public Class ServiceClient
             ' Fires every 1,000,000 ms, about 16.7 minutes; the callback has no body.
             TimerSettingsServer = New Threading.Timer(delegateTimerSettingsServer, Nothing, 1000000, 1000000)
 
-            Dim delegatTimerOrders As New TimerCallback(AddressOf TimerOrders_Tick)
+            Dim delegateTimerOrders As New TimerCallback(AddressOf TimerOrders_Tick)
             ' Polls for orders every 60 seconds, the first time 60 seconds after start.
-            TimerOrders = New Threading.Timer(delegatTimerOrders, Nothing, 60000, 60000)
+            TimerOrders = New Threading.Timer(delegateTimerOrders, Nothing, 60000, 60000)
 
             ' Only when the data directory is missing, the UI is started minimized, and only if it
             ' is not already running.
@@ -211,9 +211,9 @@ Public Class ServiceClient
             tr_timerThread.Start()
 
             ' LastUpdateCheck starts as DateTime.MinValue, so the first tick always checks. It is
-            ' set inside UpateCheck.
+            ' set inside UpdateCheck.
             If LastUpdateCheck.AddMinutes(15) < DateTime.Now Then
-                Dim tr_UpdateCheck As New System.Threading.Thread(AddressOf UpateCheck)
+                Dim tr_UpdateCheck As New System.Threading.Thread(AddressOf UpdateCheck)
                 tr_UpdateCheck.Start()
             End If
 
@@ -479,8 +479,8 @@ NEXT_CHECK:
             clSound = New Media.SoundPlayer(clFilePath)
             clSound.PlayLooping()
 
-            Dim delegatTimerOrdersNotification As New TimerCallback(AddressOf TimerOrdersNotification_Tick)
-            TimerOrdersNotification = New Threading.Timer(delegatTimerOrdersNotification, Nothing, 10000, 10000)
+            Dim delegateTimerOrdersNotification As New TimerCallback(AddressOf TimerOrdersNotification_Tick)
+            TimerOrdersNotification = New Threading.Timer(delegateTimerOrdersNotification, Nothing, 10000, 10000)
 
         Catch ex As Exception
             Properties.LogWrite("ServiceClient - OrderNotification_Check", ex.Message, Properties.eLogType.ERROR, Nothing)
@@ -521,7 +521,6 @@ NEXT_CHECK:
         Try
 
             strLogInGUID = Properties.SettingsRead.SeLogInGuid
-            Dim IsLoggedIn As Boolean = False
 
             If Not String.IsNullOrWhiteSpace(strLogInGUID) = True Then
                 clProperties.LogInStatus = WSvc.LogIn(Properties.GetKeyEncrypted, String.Empty, String.Empty, EncryptString(strLogInGUID, Properties.constOrderClientPassword, Nothing), True)
@@ -541,15 +540,15 @@ NEXT_CHECK:
 
 #End Region
 
-#Region "UpateCheck"
+#Region "UpdateCheck"
 
-    Private Sub UpateCheck()
+    Private Sub UpdateCheck()
         ' Skips this run while another update check is in progress.
         If ThUpdateCheckStarted = True Then
             Exit Sub
         End If
 
-        Properties.LogWrite("ServiceClient - UpateCheck", "Start", Properties.eLogType.INFO, Nothing)
+        Properties.LogWrite("ServiceClient - UpdateCheck", "Start", Properties.eLogType.INFO, Nothing)
 
         Dim tr_WSvc As WSvcOrderClient.WSvcOrderClient = Nothing
 
@@ -588,12 +587,12 @@ NEXT_CHECK:
             ' Otherwise the XML is deleted and a new download follows.
             If File.Exists(Properties.GetFilePathUpdateXml) = True Then
                 Dim tr_UpdateXml As CLASSES.CLASS_VersionInfo = SerializationEx.XmlStringToObject(New CLASSES.CLASS_VersionInfo, My.Computer.FileSystem.ReadAllText(Properties.GetFilePathUpdateXml, System.Text.Encoding.Default))
-                Dim tr_VerSersion_UpdateXmlString As String = tr_UpdateXml.VerNrServerCurrent
+                Dim tr_Version_UpdateXmlString As String = tr_UpdateXml.VerNrServerCurrent
                 If clSettings.SeIsBeta = True AndAlso String.IsNullOrWhiteSpace(tr_UpdateXml.VerNrServerBeta) = False Then
-                    tr_VerSersion_UpdateXmlString = tr_UpdateXml.VerNrServerBeta
+                    tr_Version_UpdateXmlString = tr_UpdateXml.VerNrServerBeta
                 End If
 
-                Select Case GetVersionHigher(tr_VersionServerString, tr_VerSersion_UpdateXmlString)
+                Select Case GetVersionHigher(tr_VersionServerString, tr_Version_UpdateXmlString)
                     Case FunctionsEx.eVersionHigher.EQUAL, FunctionsEx.eVersionHigher.SECOND
                         UpdateExecute(Properties.GetFilePathUpdateExe)
                         Exit Sub
@@ -632,11 +631,11 @@ NEXT_CHECK:
             End If
 
             If String.IsNullOrWhiteSpace(clErrorMessage) = False Then
-                Properties.LogWrite("ServiceClient - UpateCheck - ErrorMessage", clErrorMessage, Properties.eLogType.ERROR, Nothing)
+                Properties.LogWrite("ServiceClient - UpdateCheck - ErrorMessage", clErrorMessage, Properties.eLogType.ERROR, Nothing)
             End If
 
         Catch ex As Exception
-            Properties.LogWrite("ServiceClient - UpateCheck", ex.Message, Properties.eLogType.ERROR, Nothing)
+            Properties.LogWrite("ServiceClient - UpdateCheck", ex.Message, Properties.eLogType.ERROR, Nothing)
         Finally
             Try
                 If Not tr_WSvc Is Nothing Then

@@ -40,7 +40,7 @@ Public Class BranchTests
         Directory.CreateDirectory(Properties.GetDirUpdate)
         ' mscorlib (4.x), newer than the server's 1.1.0.0: nothing is fetched.
         File.Copy(GetType(Object).Assembly.Location, Properties.GetFilePathClientExe)
-        Run("UpateCheck")
+        Run("UpdateCheck")
         Assert.False(File.Exists(Properties.GetFilePathUpdateExe))
 
         ' An older client with a stored update of the server's version runs it without a new download.
@@ -48,7 +48,7 @@ Public Class BranchTests
         File.WriteAllText(Properties.GetFilePathUpdateXml, SerializationEx.ObjectToXmlString(New CLASSES.CLASS_VersionInfo With {.VerNrServerCurrent = "1.1.0.0"}))
         Dim ran As String = Path.Combine(Root, "ran.txt")
         WriteScript(Properties.GetFilePathUpdateExe, "echo ok > " & ran)
-        Run("UpateCheck")
+        Run("UpdateCheck")
         Assert.Equal("ok", File.ReadAllText(ran).Trim)
         Assert.Contains("echo ok", File.ReadAllText(Properties.GetFilePathUpdateExe))
     End Sub
