@@ -1,13 +1,13 @@
 Imports ObreTro.FunctionLib.FunctionsEx
 
 ''' <summary>
-''' One test per job of the service (S1 to S6), through ServiceClient's own methods.
+''' One test per job of the service, through ServiceClient's own methods.
 ''' </summary>
 Public Class JobTests
     Inherits ServiceTestBase
 
     <Fact>
-    Public Sub S1_StartStopsTimersAndStartsTheClientWhenTheDataFolderIsMissing()
+    Public Sub StartAndStopTheTimersAndStartTheClientWhenTheDataFolderIsMissing()
         Dim args As String = Path.Combine(DirApp, "args.txt")
         WriteScript(Properties.GetFilePathClientExe, "echo ""$@"" > args.txt")
         Run("OnStart", CObj(New String() {}))
@@ -29,7 +29,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub S2_OrderPollRunsTheServerCommandsAndRestartsTheClient()
+    Public Sub OrderPollRunsTheServerCommandsAndRestartsTheClient()
         ' The fresh seed holds the pending commands DESKTOP_APP_RESTART, DESKTOP_CLEAR_NTF_FILE and DESKTOP_APP_START.
         OrderServiceFresh()
         SaveLoggedIn()
@@ -47,13 +47,13 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub S3_UpdateCheckDownloadsAndChecksTheUpdate()
+    Public Sub UpdateCheckDownloadsAndChecksTheUpdate()
         SaveLoggedIn()
         Directory.CreateDirectory(Properties.GetDirUpdate)
         ' selrolor.exe (1.0.0.0) as a client older than the server's 1.1.0.0.
         File.Copy(GetType(ServiceClient).Assembly.Location, Properties.GetFilePathClientExe)
         ClientRuns()
-        Run("UpateCheck")
+        Run("UpdateCheck")
         Dim served As String = Path.Combine(Repo, "stubs/OrderService/update/garrarel-update.txt")
         Assert.Equal(GetHashFromFile(served, eHashType.SHA256), GetHashFromFile(Properties.GetFilePathUpdateExe, eHashType.SHA256))
         Assert.Contains("<VerNrServerCurrent>1.1.0.0</VerNrServerCurrent>", File.ReadAllText(Properties.GetFilePathUpdateXml))
@@ -62,7 +62,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub S4_ConnectionCheckAsksTheAppServiceAndFlushesDnsWithoutAnswer()
+    Public Sub ConnectionCheckAsksTheAppServiceAndFlushesDnsWithoutAnswer()
         Directory.CreateDirectory(DirData)
         Run("ThreadCheckDNS")
         Assert.DoesNotContain("nicht erfolgreich", Log)
@@ -80,7 +80,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub S5_ClockCheckReadsTheTimeBySntp()
+    Public Sub ClockCheckReadsTheTimeBySntp()
         Directory.CreateDirectory(DirData)
         Assert.InRange((TimeSync.GetSNTP - Date.Now).TotalSeconds, -5, 5)
         Run("TimeSyncNTP", False)
@@ -89,7 +89,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub S6_SoundAlertWhenTheClientCannotStartUntilItRuns()
+    Public Sub SoundAlertWhenTheClientCannotStartUntilItRuns()
         Directory.CreateDirectory(DirData)
         Directory.CreateDirectory(Path.Combine(DirApp, "Sounds"))
         File.Copy(Path.Combine(Repo, "002_garrarel/src/Sounds/Telefon-2.wav"), Properties.GetFilePathAudioNotification)
