@@ -92,7 +92,7 @@ Partial Class frmMain
         Me.labOrderTimeMinus = New DevComponents.DotNetBar.LabelX()
         Me.LabelX1 = New DevComponents.DotNetBar.LabelX()
         Me.tabItemOrderConfirm = New DevComponents.DotNetBar.TabItem(Me.components)
-        Me.btnOrderRejectKeypad = New DevComponents.DotNetBar.TabControlPanel()
+        Me.TabControlPanel2 = New DevComponents.DotNetBar.TabControlPanel()
         Me.btnTextOrderRejectKeypad = New DevComponents.DotNetBar.ButtonX()
         Me.btnOrderRejectFinish = New DevComponents.DotNetBar.ButtonX()
         Me.LabelX4 = New DevComponents.DotNetBar.LabelX()
@@ -157,7 +157,7 @@ Partial Class frmMain
         Me.TabControlPanel1.SuspendLayout()
         Me.pnlOrderConfirmTime.SuspendLayout()
         Me.pnlOrderTimeInfo.SuspendLayout()
-        Me.btnOrderRejectKeypad.SuspendLayout()
+        Me.TabControlPanel2.SuspendLayout()
         Me.TabControlPanel3.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -1229,7 +1229,7 @@ Partial Class frmMain
         '
         Me.tabOrderNav.BackColor = System.Drawing.Color.White
         Me.tabOrderNav.CanReorderTabs = False
-        Me.tabOrderNav.Controls.Add(Me.btnOrderRejectKeypad)
+        Me.tabOrderNav.Controls.Add(Me.TabControlPanel2)
         Me.tabOrderNav.Controls.Add(Me.TabControlPanel1)
         Me.tabOrderNav.Controls.Add(Me.TabControlPanel3)
         Me.tabOrderNav.Dock = System.Windows.Forms.DockStyle.Fill
@@ -1603,34 +1603,34 @@ Partial Class frmMain
         Me.tabItemOrderConfirm.Name = "tabItemOrderConfirm"
         Me.tabItemOrderConfirm.Text = "Bestätigen"
         '
-        'btnOrderRejectKeypad
+        'TabControlPanel2
         '
-        Me.btnOrderRejectKeypad.ColorSchemeStyle = CType(9, DevComponents.DotNetBar.eDotNetBarStyle)
-        Me.btnOrderRejectKeypad.Controls.Add(Me.btnTextOrderRejectKeypad)
-        Me.btnOrderRejectKeypad.Controls.Add(Me.btnOrderRejectFinish)
-        Me.btnOrderRejectKeypad.Controls.Add(Me.LabelX4)
-        Me.btnOrderRejectKeypad.Controls.Add(Me.textOrderRejectReason)
-        Me.btnOrderRejectKeypad.Controls.Add(Me.LabelX3)
-        Me.btnOrderRejectKeypad.Controls.Add(Me.combOrderRejectReason)
-        Me.btnOrderRejectKeypad.Controls.Add(Me.LabelX2)
-        Me.btnOrderRejectKeypad.DisabledBackColor = System.Drawing.Color.Empty
-        Me.btnOrderRejectKeypad.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.btnOrderRejectKeypad.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnOrderRejectKeypad.Location = New System.Drawing.Point(0, 47)
-        Me.btnOrderRejectKeypad.Name = "btnOrderRejectKeypad"
-        Me.btnOrderRejectKeypad.Padding = New System.Windows.Forms.Padding(1)
-        Me.btnOrderRejectKeypad.Size = New System.Drawing.Size(420, 483)
+        Me.TabControlPanel2.ColorSchemeStyle = CType(9, DevComponents.DotNetBar.eDotNetBarStyle)
+        Me.TabControlPanel2.Controls.Add(Me.btnTextOrderRejectKeypad)
+        Me.TabControlPanel2.Controls.Add(Me.btnOrderRejectFinish)
+        Me.TabControlPanel2.Controls.Add(Me.LabelX4)
+        Me.TabControlPanel2.Controls.Add(Me.textOrderRejectReason)
+        Me.TabControlPanel2.Controls.Add(Me.LabelX3)
+        Me.TabControlPanel2.Controls.Add(Me.combOrderRejectReason)
+        Me.TabControlPanel2.Controls.Add(Me.LabelX2)
+        Me.TabControlPanel2.DisabledBackColor = System.Drawing.Color.Empty
+        Me.TabControlPanel2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabControlPanel2.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TabControlPanel2.Location = New System.Drawing.Point(0, 47)
+        Me.TabControlPanel2.Name = "TabControlPanel2"
+        Me.TabControlPanel2.Padding = New System.Windows.Forms.Padding(1)
+        Me.TabControlPanel2.Size = New System.Drawing.Size(420, 483)
         '
         '
         '
-        Me.btnOrderRejectKeypad.Style.BackColor1.Color = System.Drawing.Color.White
-        Me.btnOrderRejectKeypad.Style.Border = DevComponents.DotNetBar.eBorderType.SingleLine
-        Me.btnOrderRejectKeypad.Style.BorderColor.Color = System.Drawing.Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(204, Byte), Integer), CType(CType(204, Byte), Integer))
-        Me.btnOrderRejectKeypad.Style.BorderSide = CType(((DevComponents.DotNetBar.eBorderSide.Left Or DevComponents.DotNetBar.eBorderSide.Right) _
+        Me.TabControlPanel2.Style.BackColor1.Color = System.Drawing.Color.White
+        Me.TabControlPanel2.Style.Border = DevComponents.DotNetBar.eBorderType.SingleLine
+        Me.TabControlPanel2.Style.BorderColor.Color = System.Drawing.Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(204, Byte), Integer), CType(CType(204, Byte), Integer))
+        Me.TabControlPanel2.Style.BorderSide = CType(((DevComponents.DotNetBar.eBorderSide.Left Or DevComponents.DotNetBar.eBorderSide.Right) _
             Or DevComponents.DotNetBar.eBorderSide.Bottom), DevComponents.DotNetBar.eBorderSide)
-        Me.btnOrderRejectKeypad.Style.GradientAngle = 90
-        Me.btnOrderRejectKeypad.TabIndex = 5
-        Me.btnOrderRejectKeypad.TabItem = Me.tabItemOrderReject
+        Me.TabControlPanel2.Style.GradientAngle = 90
+        Me.TabControlPanel2.TabIndex = 5
+        Me.TabControlPanel2.TabItem = Me.tabItemOrderReject
         '
         'btnTextOrderRejectKeypad
         '
@@ -1772,7 +1772,7 @@ Partial Class frmMain
         '
         'tabItemOrderReject
         '
-        Me.tabItemOrderReject.AttachedControl = Me.btnOrderRejectKeypad
+        Me.tabItemOrderReject.AttachedControl = Me.TabControlPanel2
         Me.tabItemOrderReject.Name = "tabItemOrderReject"
         Me.tabItemOrderReject.Text = "Ablehnen"
         '
@@ -2190,7 +2190,7 @@ Partial Class frmMain
         Me.TabControlPanel1.ResumeLayout(False)
         Me.pnlOrderConfirmTime.ResumeLayout(False)
         Me.pnlOrderTimeInfo.ResumeLayout(False)
-        Me.btnOrderRejectKeypad.ResumeLayout(False)
+        Me.TabControlPanel2.ResumeLayout(False)
         Me.TabControlPanel3.ResumeLayout(False)
         Me.ResumeLayout(False)
 

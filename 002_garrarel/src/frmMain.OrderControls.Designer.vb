@@ -13,7 +13,7 @@ Partial Class frmMain
     Friend WithEvents tabOrderNav As DevComponents.DotNetBar.TabControl
     Friend WithEvents TabControlPanel1 As DevComponents.DotNetBar.TabControlPanel
     Friend WithEvents tabItemOrderConfirm As DevComponents.DotNetBar.TabItem
-    Friend WithEvents btnOrderRejectKeypad As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabControlPanel2 As DevComponents.DotNetBar.TabControlPanel
     Friend WithEvents tabItemOrderReject As DevComponents.DotNetBar.TabItem
     Friend WithEvents textOrderConfirmMsg As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
