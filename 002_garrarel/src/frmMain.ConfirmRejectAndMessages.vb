@@ -154,7 +154,7 @@ Partial Class frmMain
 
     End Sub
 
-    Private Sub btnOrderNavConfirmFinish_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOrderNavConfirmFinishPrint.Click
+    Private Sub btnOrderNavConfirmFinishPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOrderNavConfirmFinishPrint.Click
 
         Try
 
@@ -256,13 +256,11 @@ Partial Class frmMain
 
         If sOrderTime.Length > 10 Then
 
-            Dim d As New Date(CInt(sOrderTime.Substring(6, 4)),
+            Return New Date(CInt(sOrderTime.Substring(6, 4)),
                                     CInt(sOrderTime.Substring(3, 2)),
                                     CInt(sOrderTime.Substring(0, 2)),
                                     CInt(sOrderTime.Substring(11, 2)),
                                     CInt(sOrderTime.Substring(14, 2)), 0)
-
-            Return d
 
         Else
 

@@ -231,7 +231,7 @@ Friend Class ucOrder
         WebBrowser1.Document.Write("<div style=""font-family: 'Segoe UI'; 'Helvetica'; 'Arial';"">" & host & _Value.OmCustInfo.Clone & "</div>")
     End Sub
 
-    Private Sub btnScrollUp_Click(sender As Object, e As EventArgs) Handles btnPageDown.Click
+    Private Sub btnPageDown_Click(sender As Object, e As EventArgs) Handles btnPageDown.Click
         Try
             WebBrowser1.Focus()
             SendKeys.Send("{PGDN}")
@@ -239,7 +239,7 @@ Friend Class ucOrder
         End Try
     End Sub
 
-    Private Sub btnScrollDown_Click(sender As Object, e As EventArgs) Handles btnPageUp.Click
+    Private Sub btnPageUp_Click(sender As Object, e As EventArgs) Handles btnPageUp.Click
         Try
             WebBrowser1.Focus()
             SendKeys.Send("{PGUP}")
