@@ -343,15 +343,13 @@ Friend Class FunctionsLocal
         Friend Shared Function GetPrinterPort(ByVal _PrinterName As String) As String
             ' A blank name throws instead of querying WMI.
             If String.IsNullOrWhiteSpace(_PrinterName) Then Throw New Exception("No Printer selected")
-            Dim _Port As String
             ' A single quote is escaped so the name cannot close the WQL string literal early.
             Dim _WMISearch As New System.Management.ManagementObjectSearcher("root\CIMV2", "SELECT * FROM Win32_Printer where Name ='" & _PrinterName.Replace("\", "\\").Replace("'", "\'") & "'")
             For Each _WmiObject As Management.ManagementObject In _WMISearch.Get()
                 ' DeviceID or Name may match, case-insensitively. The first match returns its
                 ' port; with no match the result is an empty string, not Nothing.
                 If _WmiObject("DeviceID").ToString.ToUpper = _PrinterName.ToUpper OrElse _WmiObject("Name").ToString.ToUpper = _PrinterName.ToUpper Then
-                    _Port = CStr(_WmiObject("PortName"))
-                    Return _Port
+                    Return CStr(_WmiObject("PortName"))
                 End If
             Next
             Return String.Empty

@@ -10,7 +10,7 @@ Imports garrarel.CLASSES
 Partial Friend Class frmMain
     Inherits DevComponents.DotNetBar.Metro.MetroAppForm
 
-#Region "FUNCTIONS, PROPERTIES & LOGIC - PARTIAL 4"
+#Region "FUNCTIONS, PROPERTIES & LOGIC"
 
 #Region "ORDERS - FUNCTIONS AND LOGIC"
 
@@ -407,7 +407,6 @@ Partial Friend Class frmMain
             ClearData()
 
             Dim tmpOrder As CLASS_OrdersMin
-            Dim strUniqueName As String = String.Empty
             Dim tile As MetroTileItem = TryCast(sender, MetroTileItem)
 
             If tile Is Nothing Then Exit Sub
@@ -465,7 +464,6 @@ Partial Friend Class frmMain
             Dim tmpOrder As CLASS_OrdersMin = DirectCast(itemPnlOrders.Tag, CLASS_OrdersMin)
             Dim ordGuid As String = tmpOrder.OmGuid
             Dim metroTil As MetroTileItem = Nothing
-            Dim metroTilId As Integer = -1
 
             tmpOrder = Nothing
 
@@ -473,7 +471,6 @@ Partial Friend Class frmMain
 
             metroTil = Nothing
 
-            Dim metroCount As Integer = 0
             ' This searches by guid rather than by reference because the Tag order and the tile's
             ' order can be different objects.
             For Each tItemOr As BaseItem In itemPnlOrders.Items
@@ -484,13 +481,10 @@ Partial Friend Class frmMain
 
                     If tmpOrder IsNot Nothing AndAlso tmpOrder.OmGuid = ordGuid Then
                         metroTil = tItem
-                        metroTilId = metroCount
 
                         Exit For
                     End If
                 End If
-
-                metroCount += 1
             Next
 
             If metroTil IsNot Nothing Then

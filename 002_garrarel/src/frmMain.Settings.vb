@@ -390,7 +390,6 @@ Partial Class frmMain
     ''' 70.
     ''' </summary>
     Private Function AudioGetVolume() As Integer
-        Dim _return As Integer = 0
         Dim deviceEnumerator As New MMDeviceEnumerator()
         Dim device As MMDevice = deviceEnumerator.GetDefaultAudioEndpoint(EDataFlow.eRender, ERole.eMultimedia)
 
@@ -400,7 +399,7 @@ Partial Class frmMain
 
         End With
 
-        If soundState < _return Then soundState = _return / 100
+        If soundState < 0 Then soundState = 0
 
         Return soundState
     End Function
@@ -456,7 +455,7 @@ Partial Class frmMain
             Else
                 ' Minutes are rounded to whole numbers, e.g. 14.6 minutes left shows "in 15
                 ' Minuten".
-                labOrderConfirmMinutes.Text = "in " & FormatNumber((CType(dt_selected - DateTime.Now, TimeSpan).TotalMinutes), 0, TriState.True, TriState.UseDefault, TriState.True) & " Minuten"
+                labOrderConfirmMinutes.Text = "in " & FormatNumber((dt_selected - DateTime.Now).TotalMinutes, 0, TriState.True, TriState.UseDefault, TriState.True) & " Minuten"
                 If labOrderConfirmMinutes.Visible = False Then labOrderConfirmMinutes.Visible = True
             End If
 

@@ -273,17 +273,9 @@ Partial Friend Class frmMain
                 Throw New Exception("ACHTUNG!!!! Es sind noch OFFENE Bestellungen vorhanden! Diese müssen zuerst bearbeitet werden, bevor das Restaurant geschlossen werden kann.")
             End If
 
-            Try
-
-
-            Catch x As Exception
-
-            End Try
-
-
             ' Browser
-            If IO.File.Exists(CStr(Properties.GetFilePathBrowser)) Then
-                ProcessStart(CStr(Properties.GetFilePathBrowser), eProcessWindows.Maximized, False, CStr(Properties.GetTimeUrl), ProcessWindowStyle.Maximized, False, Path.GetTempPath(), True)
+            If IO.File.Exists(Properties.GetFilePathBrowser) Then
+                ProcessStart(Properties.GetFilePathBrowser, eProcessWindows.Maximized, False, Properties.GetTimeUrl, ProcessWindowStyle.Maximized, False, Path.GetTempPath(), True)
             Else
                 Dim clfrmTime As New frmTimes(300)
                 clfrmTime.ShowDialog()

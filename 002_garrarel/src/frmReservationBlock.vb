@@ -61,17 +61,17 @@ Public Class frmReservationBlock
             labError.Visible = False
             Me.Cursor = Cursors.WaitCursor
             Dim myData As CLASSES.CLASS_ResBlocked = Me.GetData()
-            Dim encryptedData As String = ObreTro.FunctionLib.SerializationEx.ObjectToXmlString(myData)
+            Dim strValue As String = ObreTro.FunctionLib.SerializationEx.ObjectToXmlString(myData)
 
             Dim _er As String = String.Empty
-            WSvc.SetReservationBlock(GetKeyEncrypted(), GetAutoLoginEncrypted(), encryptedData, _er)
+            WSvc.SetReservationBlock(GetKeyEncrypted(), GetAutoLoginEncrypted(), strValue, _er)
 
             ' The server reports failure only through _er. Throwing sends it to the catch, which
             ' shows it in labError and keeps the dialog open.
             If Not String.IsNullOrWhiteSpace(_er) Then
                 Throw New Exception(_er)
             Else
-                encryptedData = Nothing
+                strValue = Nothing
 
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()

@@ -316,7 +316,7 @@ Public Class frmTimes
         End If
         ' btnRestaurantClosing_Click reads this back with CBool, so the closed state it acts on is
         ' the one from the last successful LoadData.
-        btnRestaurantClosing.Tag = CBool(_Closed)
+        btnRestaurantClosing.Tag = _Closed
     End Sub
 
     Private Sub btnRestaurantClosing_Click(sender As Object, e As EventArgs) Handles btnRestaurantClosing.Click
