@@ -3,13 +3,13 @@ Imports garrarel.CLASSES
 Imports garrarel.WSvcOrderClient
 
 ''' <summary>
-''' One test per job of the order client (G1..G17), through its own code as a user reaches it.
+''' One test per job of the order client, through its own code as a user reaches it.
 ''' </summary>
 Public Class JobTests
     Inherits ClientTestBase
 
     <Fact>
-    Public Sub G1_StartMaximizedWithSettingsAndOrdersThenSecondStartHandsOver()
+    Public Sub StartMaximizedWithSettingsAndOrdersThenSecondStartHandsOver()
         ChangeSettings(Sub(s) s.SeAlwaysOnTop = True)
         Dim shown As String = Nothing
         Using t As New Timer With {.Interval = 100, .Enabled = True}
@@ -38,7 +38,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G2_LogInThroughFormAndLogOutAfterQuestion()
+    Public Sub LogInThroughFormAndLogOutAfterQuestion()
         ChangeSettings(Sub(s) s.SeLogInGuid = String.Empty)
         Answer(Press("btnOK", "textUserName", "restaurant", "textPassword", "falsch"), Ok,
                Press("btnOK", "textUserName", "restaurant", "textPassword", "Test#2024"))
@@ -59,7 +59,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G3_TilesGroupedOpenOtherCancelledAndRefreshedInTheBackground()
+    Public Sub TilesGroupedOpenOtherCancelledAndRefreshedInTheBackground()
         Dim list = GetOrdersVisible(Nothing, True)
         ShowMain()
         Dim expected = list.Where(AddressOf IsOpen).OrderBy(Function(o) o.OmCustStampDate).
@@ -80,7 +80,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G4_OpenOrderShowsDetailsAndTabsPerStatus()
+    Public Sub OpenOrderShowsDetailsAndTabsPerStatus()
         Dim pickup = Pick(Function(l) l.FirstOrDefault(Function(o) IsOpen(o) AndAlso Service(o) = eServices.PICKUP))
         Dim done = Pick(Function(l) l.FirstOrDefault(Function(o) Not IsOpen(o)))
         ShowMain()
@@ -101,7 +101,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G5_ConfirmPickupWithNewTimeMessageAndPrint()
+    Public Sub ConfirmPickupWithNewTimeMessageAndPrint()
         Dim order = Pick(Function(l) l.FirstOrDefault(Function(o) IsOpen(o) AndAlso Service(o) = eServices.PICKUP AndAlso o.OmCustInfo.Contains("(ASAP)")))
         ChangeSettings(Sub(s) s.SePrinter = "Kasse")
         ShowMain()
@@ -123,7 +123,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G6_RejectDeliveryWithReasonAndEmployee()
+    Public Sub RejectDeliveryWithReasonAndEmployee()
         Dim order = Pick(Function(l) l.FirstOrDefault(Function(o) IsOpen(o) AndAlso o.OmMaName AndAlso Service(o) = eServices.DELIVERY))
         ShowMain()
         Click(Tile(order.OmGuid))
@@ -140,7 +140,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G7_ChangeWishTimeAfterQuestion()
+    Public Sub ChangeWishTimeAfterQuestion()
         Dim order = Pick(Function(l) l.FirstOrDefault(Function(o) IsOpen(o) AndAlso Service(o) = eServices.PICKUP AndAlso Not o.OmCustInfo.Contains("(ASAP)")))
         ShowMain()
         Click(Tile(order.OmGuid))
@@ -157,7 +157,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G8_HideFinishedOrder()
+    Public Sub HideFinishedOrder()
         Dim order = Pick(Function(l) l.FirstOrDefault(Function(o) Not IsOpen(o) AndAlso Not o.OmStorno))
         ShowMain()
         Click(Tile(order.OmGuid))
@@ -169,7 +169,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G9_BlockReservationsFromMenuAndFromReservation()
+    Public Sub BlockReservationsFromMenuAndFromReservation()
         Dim reservation = Pick(Function(l) l.FirstOrDefault(Function(o) Not IsOpen(o) AndAlso Service(o) = eServices.RESERVATION))
         ShowMain()
         Dim offered As New List(Of Date)
@@ -193,7 +193,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G10_TimesDialogSwitchesSlotAndClosesAndOpensRestaurant()
+    Public Sub TimesDialogSwitchesSlotAndClosesAndOpensRestaurant()
         ' Open pickups and deliveries keep the dialog shut; an open reservation does not.
         For Each o In GetOrdersVisible(Nothing, True).Where(Function(x) IsOpen(x) AndAlso Service(x) <> eServices.RESERVATION)
             Hide(o.OmGuid)
@@ -234,7 +234,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G11_SettingsBehindPin()
+    Public Sub SettingsBehindPin()
         ShowMain()
         Answer(Press("btnOK", "textPin", "1234"), Press("btnOK", "textPin", constOrderClientSettingsPin))
         Click(FormMain.snProperties)
@@ -254,7 +254,7 @@ Public Class JobTests
             .combSettingsMuteTo.SelectedItem = "06"
             .textSettingsMuteDays.Text = "6; 7"
             .btnSettingsMuteDays.PerformClick()
-            .combSettingsPosPopup.SelectedIndex = 3
+            .combSettingsPosPopup.SelectedIndex = frmMain.eGuiPopupPosition.RIGHTBOTTOM
             .textSettingsIntervallPopup.Value = 10
             .textSettingsIntervallRestart.Value = 30
             .chkSettingsOnTop.Checked = True
@@ -274,7 +274,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G12_AlertWithSoundUntilClickedThenFirstOpenOrder()
+    Public Sub AlertWithSoundUntilClickedThenFirstOpenOrder()
         Dim oldest = Pick(Function(l) l.Where(AddressOf IsOpen).OrderBy(Function(o) o.OmCustStampDate).FirstOrDefault)
         ChangeSettings(Sub(s)
                            s.SePopupPosition = frmMain.eGuiPopupPosition.RIGHTBOTTOM
@@ -302,7 +302,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G13_CommandFilesFromTheService()
+    Public Sub CommandFilesFromTheService()
         ShowMain()
         Dim command = Sub(name As String) File.WriteAllText(Path.Combine(GetDirCommands, name), String.Empty)
         FormMain.WindowState = FormWindowState.Minimized
@@ -328,7 +328,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G14_PrintAddsNoteOnceAndDropsHistoryLink()
+    Public Sub PrintAddsNoteOnceAndDropsHistoryLink()
         Dim open = Pick(Function(l) l.FirstOrDefault(AddressOf IsOpen))
         Dim done = Pick(Function(l) l.FirstOrDefault(Function(o) Not IsOpen(o)))
         ' The page setup that printing changes comes back after it as it was before the first print.
@@ -357,7 +357,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G15_BackOfficeRemoteSupportAndWindowButtons()
+    Public Sub BackOfficeRemoteSupportAndWindowButtons()
         Pick(Function(l) l.FirstOrDefault(AddressOf IsOpen))
         ShowMain()
         ' The back office gets its log-in task, the window goes down; Mono 6.8 cannot open a URL
@@ -386,7 +386,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G16_KeypadForTextsAndEmployeeDialog()
+    Public Sub KeypadForTextsAndEmployeeDialog()
         Dim order = Pick(Function(l) l.FirstOrDefault(Function(o) IsOpen(o) AndAlso o.OmMaName))
         ShowMain()
         Click(Tile(order.OmGuid))
@@ -419,7 +419,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub G17_AutoConfirmConfirmsFirstOpenOrderAndCloses()
+    Public Sub AutoConfirmConfirmsFirstOpenOrderAndCloses()
         Dim order = Pick(Function(l)
                              Dim first = l.Where(AddressOf IsOpen).OrderBy(Function(o) o.OmCustStampDate).FirstOrDefault
                              Return If(first IsNot Nothing AndAlso Not first.OmMaName, first, Nothing)
