@@ -288,14 +288,14 @@ Partial Class frmMain
 
         For Each _Item In itemPnlOrders.Items
             Try
-                Dim ThisMeti = TryCast(_Item, DevComponents.DotNetBar.Metro.MetroTileItem)
-                If ThisMeti Is Nothing Then Continue For
+                Dim tile = TryCast(_Item, DevComponents.DotNetBar.Metro.MetroTileItem)
+                If tile Is Nothing Then Continue For
 
-                Dim AdaptOrder As CLASS_OrdersMin = ThisMeti.Tag
+                Dim tileOrder As CLASS_OrdersMin = tile.Tag
                 ' The first open, non-cancelled tile is chosen. Since open tiles are added oldest
                 ' first, this is the oldest open order.
-                If AdaptOrder.OmStatus = eOrderStatus.OPEN.ToString AndAlso Not AdaptOrder.OmStorno Then
-                    OrderGuid = AdaptOrder.OmGuid
+                If tileOrder.OmStatus = eOrderStatus.OPEN.ToString AndAlso Not tileOrder.OmStorno Then
+                    OrderGuid = tileOrder.OmGuid
                     Exit For
                 End If
             Catch ex As Exception
@@ -393,10 +393,10 @@ Partial Class frmMain
             If IsMuted Then
                 ' This stops a sound that began looping before the mute window started, so it does
                 ' not keep playing through the muted time.
-                If Not clAudioX Is Nothing Then
-                    clAudioX.Stop()
-                    clAudioX.Dispose()
-                    clAudioX = Nothing
+                If Not clAudioNotify Is Nothing Then
+                    clAudioNotify.Stop()
+                    clAudioNotify.Dispose()
+                    clAudioNotify = Nothing
                 End If
 
             End If
@@ -504,9 +504,9 @@ SOUNDMUTE:
             If Not IsMuted AndAlso File.Exists(FileAudio_Notify) Then
                 AudioCheckVolume()
 
-                clAudioX = New SoundPlayer(FileAudio_Notify)
+                clAudioNotify = New SoundPlayer(FileAudio_Notify)
                 ' The sound loops until OrderNotification_Clear or the mute check stops it.
-                clAudioX.PlayLooping()
+                clAudioNotify.PlayLooping()
             End If
 
             IsNotificationActive = True
@@ -553,7 +553,7 @@ SOUNDMUTE:
                 clAlert = Nothing
             End If
 
-            AudioClear(clAudioX)
+            AudioClear(clAudioNotify)
         Catch ex As Exception
             'NO ERROR!
         End Try

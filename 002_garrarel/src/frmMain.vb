@@ -50,7 +50,7 @@ Partial Friend Class frmMain
     ''' override above releases them only if they were added to that container.
     ''' </summary>
     Dim clAudioTest As System.Media.SoundPlayer
-    Dim clAudioX As System.Media.SoundPlayer
+    Dim clAudioNotify As System.Media.SoundPlayer
     Dim clAlert As DevComponents.DotNetBar.Controls.DesktopAlertWindow
     Dim IsNotificationActive As Boolean
 

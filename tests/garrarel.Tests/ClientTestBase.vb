@@ -136,7 +136,7 @@ Public MustInherit Class ClientTestBase
     ''' until the alert sound plays.
     ''' </summary>
     Protected Shared Sub SoundPlays()
-        Dim player As Object = Field("clAudioX")
+        Dim player As Object = Field("clAudioNotify")
         Assert.True(WaitFor(Function() GetType(Media.SoundPlayer).GetField("adev", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(player) IsNot Nothing))
     End Sub
 

@@ -101,7 +101,7 @@ Public Class RuleTests
         Dim check = Function(change As Action(Of CLASS_Settings))
                         ChangeSettings(change)
                         Click(FormMain.btnOrdersReload)
-                        Dim plays As Boolean = Alert() IsNot Nothing AndAlso Field("clAudioX") IsNot Nothing
+                        Dim plays As Boolean = Alert() IsNot Nothing AndAlso Field("clAudioNotify") IsNot Nothing
                         If plays Then SoundPlays()
                         Return plays
                     End Function
